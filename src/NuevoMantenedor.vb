@@ -108,7 +108,7 @@ Public Class NuevoMantenedor
             ' centroco.dbf holds one row per phone number with the six field columns. Both
             ' branches relaunch compara once per load listed in CARGAS.dbf; the table is created
             ' first only when it is missing.
-            If Not System.IO.File.Exists(Application.StartupPath & "\CENTROCO.DBF") Then
+            If Not System.IO.File.Exists(Application.StartupPath & "\centroco.dbf") Then
                 Dim msgDatos(6) As Object
                 comdbf.CommandText = "create table centroco (numero VARCHAR(15), campo1 varchar(50), campo2 varchar(50), campo3 varchar(50), campo4 varchar(50), campo5 varchar(50), campo6 varchar(50))"
                 comdbf.ActiveConnection = condbf
@@ -219,8 +219,9 @@ Public Class NuevoMantenedor
 
                 aString = ""
                 ' aString keeps the last removed item, and the database and file steps below act
-                ' on that one name.
-                For Each i As Integer In Me.ListBox1.SelectedIndices
+                ' on that one name. The indexes are copied first: under Mono, removing an item
+                ' while enumerating SelectedIndices throws.
+                For Each i As Integer In Me.ListBox1.SelectedIndices.Cast(Of Integer).ToArray()
                     aString = CType(ListBox1.Items.Item(i), String)
                     Me.ListBox1.Items.RemoveAt(i)
                 Next
@@ -277,9 +278,12 @@ Public Class NuevoMantenedor
     End Sub
 
     ''' <summary>
-    ''' Rebuilt on every entry to the tab, so names added or removed on the first tab show up.
+    ''' Rebuilt on every entry to the tab, so names added or removed on the first tab show up. Mono
+    ''' also raises TabPage2.Enter when the focus moves inside the tab, which cleared the chosen
+    ''' field, so the rebuild follows the tab selection instead.
     ''' </summary>
-    Private Sub TabPage2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage2.Enter
+    Private Sub TabPage2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+        If TabControl1.SelectedTab IsNot TabPage2 Then Exit Sub
         Dim centro As Object
         'ARMA LOS COMBOS 
         Me.ComboBox1.Items.Clear()
@@ -409,7 +413,7 @@ Public Class NuevoMantenedor
         dataAdapter.Fill([set], lector, "MyTable")
 
         table = [set].Tables(0)
-        Me.grid.DataSource = ""
+        Me.grid.DataSource = Nothing
         Me.grid.DataSource = table
         Me.grid.Refresh()
         condbf.Close()
@@ -429,15 +433,8 @@ Public Class NuevoMantenedor
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim archi As String = ""
         Dim stw3 As System.IO.StreamWriter
-        If Me.ComboBox1.SelectedIndex = 0 Then
-            archi = "\centrocosto.txt"
-        End If
-
-        If Me.ComboBox1.SelectedIndex = 1 Then
-            archi = "\usuario.txt"
-        End If
         Dim centro As Object
-        If Me.ComboBox1.SelectedIndex > 1 Then
+        If Me.ComboBox1.SelectedIndex >= 0 Then
             Dim centro2 As String
             centro = Me.ComboBox1.Items.Item(Me.ComboBox1.SelectedIndex)
             ruta = Application.StartupPath.ToString()
@@ -466,7 +463,8 @@ Public Class NuevoMantenedor
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim stw3 As System.IO.StreamWriter
         If ListBox2.SelectedIndex <> "-1" Then
-            For Each i As Integer In Me.ListBox2.SelectedIndices
+            ' Copied first, as in Button2_Click.
+            For Each i As Integer In Me.ListBox2.SelectedIndices.Cast(Of Integer).ToArray()
                 Me.ListBox2.Items.RemoveAt(i)
 
             Next
@@ -475,14 +473,7 @@ Public Class NuevoMantenedor
 
             Dim archi As String
             archi = ""
-            If Me.ComboBox1.SelectedIndex = 0 Then
-                archi = "\centrocosto.txt"
-            End If
-
-            If Me.ComboBox1.SelectedIndex = 1 Then
-                archi = "\usuario.txt"
-            End If
-            If Me.ComboBox1.SelectedIndex > 1 Then
+            If Me.ComboBox1.SelectedIndex >= 0 Then
                 Dim centro As Object
                 Dim centro2 As String
                 centro = Me.ComboBox1.Items.Item(Me.ComboBox1.SelectedIndex)
@@ -916,10 +907,10 @@ Public Class NuevoMantenedor
             ruta2 = Application.StartupPath.ToString()
 
             'Elimina Base Actual y Recrea un Vacio
-            If (System.IO.File.Exists(ruta2 & "\BASE.dbf")) Then
-                ' BASE.dbf and historia.dbf are recreated empty with the same schema, but only
+            If (System.IO.File.Exists(ruta2 & "\base.dbf")) Then
+                ' base.dbf and historia.dbf are recreated empty with the same schema, but only
                 ' when they existed before.
-                System.IO.File.Delete(ruta2 & "\BASE.dbf")
+                System.IO.File.Delete(ruta2 & "\base.dbf")
                 If Not (System.IO.File.Exists(Application.StartupPath & "\base.dbf")) Then
 
                     condbf.ConnectionString = "DefaultDir=" & ruta2 & ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" & ruta2
@@ -1144,7 +1135,7 @@ Public Class NuevoMantenedor
 
                 table = [set].Tables(0)
 
-                Me.grid.DataSource = ""
+                Me.grid.DataSource = Nothing
                 Me.grid.DataSource = table
                 Me.grid.Refresh()
             Else
@@ -1164,7 +1155,7 @@ Public Class NuevoMantenedor
 
                 table = [set].Tables(0)
 
-                Me.grid.DataSource = ""
+                Me.grid.DataSource = Nothing
                 Me.grid.DataSource = table
                 Me.grid.Refresh()
 

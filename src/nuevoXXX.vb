@@ -422,6 +422,8 @@ Public Class nuevoXXX
         e.Graphics.DrawString("CELULAR", fuente8, Brushes.Black, 45, linea - 20)
         e.Graphics.DrawString("USUARIO", fuente8, Brushes.Black, 90, linea - 20)
         e.Graphics.DrawString(DataGridView1.Columns(2).HeaderText.ToString, fuente8, Brushes.Black, 280, linea - 20)
+        e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 360, linea - 30, drawformat)
+        e.Graphics.DrawString("FAM.", fuente8, Brushes.Black, 360, linea - 20, drawformat)
         e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 400, linea - 30, drawformat)
         e.Graphics.DrawString("INCLU.", fuente8, Brushes.Black, 400, linea - 20, drawformat)
 
@@ -462,7 +464,7 @@ Public Class nuevoXXX
         ' 160 + 29*20 = 740, just above the footer line at 760. reglon is a field, not a local, so
         ' each PrintPage call resumes at the first row not yet drawn.
         While reglonaimprimir < 30 And reglon < conteofilas2
-            While columna < 20
+            While columna < 21
 
                 Select Case columna
                     Case 0
@@ -490,63 +492,67 @@ Public Class nuevoXXX
                         End If
                     Case 3
                         If reglon <> DataGridView1.Rows.Count - 1 Then
-                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 400, linea, drawformat)
-
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 360, linea, drawformat)
                         End If
-
                     Case 4
                         If reglon <> DataGridView1.Rows.Count - 1 Then
-                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 440, linea, drawformat)
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 400, linea, drawformat)
 
                         End If
 
                     Case 5
                         If reglon <> DataGridView1.Rows.Count - 1 Then
-                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 480, linea, drawformat)
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 440, linea, drawformat)
 
                         End If
+
                     Case 6
                         If reglon <> DataGridView1.Rows.Count - 1 Then
-                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 520, linea, drawformat)
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 480, linea, drawformat)
 
                         End If
                     Case 7
                         If reglon <> DataGridView1.Rows.Count - 1 Then
-                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 560, linea, drawformat)
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 520, linea, drawformat)
 
                         End If
                     Case 8
+                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 560, linea, drawformat)
+
+                        End If
+                    Case 9
 
                         If reglon <> DataGridView1.Rows.Count - 1 Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 600, linea, drawformat)
 
                         End If
 
-                    Case 9
+                    Case 10
                         ' "##,##0" adds group separators: 1234567 prints as 1,234,567, using the
                         ' current culture's separator.
                         e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 640, linea, drawformat)
 
-                    Case 10
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 680, linea, drawformat)
                     Case 11
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 720, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 680, linea, drawformat)
                     Case 12
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 760, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 720, linea, drawformat)
                     Case 13
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 800, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 760, linea, drawformat)
                     Case 14
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 840, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 800, linea, drawformat)
                     Case 15
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 880, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 840, linea, drawformat)
                     Case 16
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 920, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 880, linea, drawformat)
                     Case 17
-                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 960, linea, drawformat)
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 920, linea, drawformat)
                     Case 18
+                        e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 960, linea, drawformat)
+                    Case 19
                         e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 1000, linea, drawformat)
 
-                    Case 19
+                    Case 20
                         e.Graphics.DrawString(Format(DataGridView1(columna, reglon).Value, "##,##0"), fuente9, Brushes.Black, 1040, linea, drawformat)
 
                 End Select
@@ -627,23 +633,24 @@ Public Class nuevoXXX
             DataGridView1.Rows(i).Cells(1).Value = rs("usuario").Value.ToString
             DataGridView1.Rows(i).Cells(2).Value = rs(campo).Value.ToString
 
-            DataGridView1.Rows(i).Cells(3).Value = ConsultaporUsuario.ahoras(rs("sum_exp_3").Value)
-            DataGridView1.Rows(i).Cells(4).Value = ConsultaporUsuario.ahoras(rs("sum_exp_4").Value)
-            DataGridView1.Rows(i).Cells(5).Value = rs("sum_exp_5").Value
-            DataGridView1.Rows(i).Cells(6).Value = rs("sum_exp_18").Value
-            DataGridView1.Rows(i).Cells(7).Value = ConsultaporUsuario.ahoras(rs("sum_exp_6").Value)
-            DataGridView1.Rows(i).Cells(8).Value = ConsultaporUsuario.ahoras(rs("sum_exp_7").Value)
-            DataGridView1.Rows(i).Cells(9).Value = rs("sum_exp_8").Value
-            DataGridView1.Rows(i).Cells(10).Value = rs("sum_exp_9").Value
-            DataGridView1.Rows(i).Cells(11).Value = rs("sum_exp_10").Value
-            DataGridView1.Rows(i).Cells(12).Value = rs("sum_exp_11").Value
-            DataGridView1.Rows(i).Cells(13).Value = rs("sum_exp_12").Value
-            DataGridView1.Rows(i).Cells(14).Value = rs("sum_exp_13").Value
-            DataGridView1.Rows(i).Cells(15).Value = rs("sum_exp_14").Value
-            DataGridView1.Rows(i).Cells(16).Value = rs("sum_exp_15").Value
-            DataGridView1.Rows(i).Cells(17).Value = rs("sum_exp_16").Value - (rs("sum_exp_8").Value + rs("sum_exp_9").Value + rs("sum_exp_10").Value + rs("sum_exp_11").Value + rs("sum_exp_12").Value + rs("sum_exp_13").Value + rs("sum_exp_14").Value + rs("sum_exp_15").Value + rs("sum_exp_17").Value)
-            DataGridView1.Rows(i).Cells(18).Value = rs("sum_exp_17").Value
-            DataGridView1.Rows(i).Cells(19).Value = rs("sum_exp_16").Value
+            DataGridView1.Rows(i).Cells(3).Value = ConsultaporUsuario.ahoras(rs("sum_exp_19").Value)
+            DataGridView1.Rows(i).Cells(4).Value = ConsultaporUsuario.ahoras(rs("sum_exp_3").Value - rs("sum_exp_19").Value)
+            DataGridView1.Rows(i).Cells(5).Value = ConsultaporUsuario.ahoras(rs("sum_exp_4").Value)
+            DataGridView1.Rows(i).Cells(6).Value = rs("sum_exp_5").Value
+            DataGridView1.Rows(i).Cells(7).Value = rs("sum_exp_18").Value
+            DataGridView1.Rows(i).Cells(8).Value = ConsultaporUsuario.ahoras(rs("sum_exp_6").Value)
+            DataGridView1.Rows(i).Cells(9).Value = ConsultaporUsuario.ahoras(rs("sum_exp_7").Value)
+            DataGridView1.Rows(i).Cells(10).Value = rs("sum_exp_8").Value
+            DataGridView1.Rows(i).Cells(11).Value = rs("sum_exp_9").Value
+            DataGridView1.Rows(i).Cells(12).Value = rs("sum_exp_10").Value
+            DataGridView1.Rows(i).Cells(13).Value = rs("sum_exp_11").Value
+            DataGridView1.Rows(i).Cells(14).Value = rs("sum_exp_12").Value
+            DataGridView1.Rows(i).Cells(15).Value = rs("sum_exp_13").Value
+            DataGridView1.Rows(i).Cells(16).Value = rs("sum_exp_14").Value
+            DataGridView1.Rows(i).Cells(17).Value = rs("sum_exp_15").Value
+            DataGridView1.Rows(i).Cells(18).Value = rs("sum_exp_16").Value - (rs("sum_exp_8").Value + rs("sum_exp_9").Value + rs("sum_exp_10").Value + rs("sum_exp_11").Value + rs("sum_exp_12").Value + rs("sum_exp_13").Value + rs("sum_exp_14").Value + rs("sum_exp_15").Value + rs("sum_exp_17").Value)
+            DataGridView1.Rows(i).Cells(19).Value = rs("sum_exp_17").Value
+            DataGridView1.Rows(i).Cells(20).Value = rs("sum_exp_16").Value
             i += 1
             rs.MoveNext()
 
