@@ -66,7 +66,11 @@ Public Class Form7
 
     End Sub
 
-    Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentDoubleClick
+    ''' <summary>
+    ''' Mono's DataGridView never raises CellContentDoubleClick, so the double-click on the cell is
+    ''' handled instead.
+    ''' </summary>
+    Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
 
         ' Only the CONCEPTO column reacts. Label1 gets the concept and Label2 the subgroup of the
         ' clicked row, and both are set before detalleconceptos is shown.
