@@ -80,14 +80,14 @@ Public Module Soporte
         Return principal
     End Function
 
-    ''' <summary>Filas de una consulta hecha con el mismo ADODB que usa el programa.</summary>
-    Friend Function Consulta(ByVal sql As String) As List(Of Dictionary(Of String, Object))
+    ''' <summary>Ejecuta SQL con el mismo ADODB que usa el programa y da las filas de un select.</summary>
+    Friend Function BaseDatos(ByVal texto As String) As List(Of Dictionary(Of String, Object))
         Dim conexion As New ADODB.Connection
         Dim comando As New ADODB.Command
         conexion.ConnectionString = "DefaultDir=" & Carpeta & ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" & Carpeta
         conexion.Open()
         comando.ActiveConnection = conexion
-        comando.CommandText = sql
+        comando.CommandText = texto
         Dim registros As ADODB.Recordset = comando.Execute()
         Dim filas As New List(Of Dictionary(Of String, Object))
         While Not registros.EOF
