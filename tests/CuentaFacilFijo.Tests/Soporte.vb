@@ -125,7 +125,9 @@ Friend Class Dialogos
                 Mensajes.Add(CStr(TipoMensaje.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(forma)))
                 forma.DialogResult = Respuesta
             ElseIf TypeOf forma Is PrintPreviewDialog Then
+                ' Refresh pinta la vista y con eso la genera antes de cerrarla.
                 Mensajes.Add(forma.Text)
+                CType(forma, PrintPreviewDialog).PrintPreviewControl.Refresh()
                 forma.Close()
             Else
                 Mensajes.Add(forma.Text)
