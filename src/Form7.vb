@@ -160,6 +160,8 @@ Public Class Form7
             conteofilas2 = conteofilas
             PrintDialog1.Document = PrintDocument1
             If PrintDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+                ' Mono's preview leaves its own print controller on the document; this one prints.
+                PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
                 PrintDocument1.Print()
             End If
         Catch ex As Exception

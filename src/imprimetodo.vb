@@ -210,6 +210,8 @@ linea:
         PrintDialog1.Document = PrintDocument1
 
         If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Mono's preview leaves its own print controller on the document; this one prints.
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
             PrintDocument1.Print()
         End If
         ' Print runs the PrintPage calls before returning, so the connection is closed only

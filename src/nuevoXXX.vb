@@ -345,6 +345,8 @@ Public Class nuevoXXX
             PrintDialog1.Document = PrintDocument1
 
             If PrintDialog1.ShowDialog() = DialogResult.OK Then
+                ' Mono's preview leaves its own print controller on the document; this one prints.
+                PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
                 PrintDocument1.Print()
             End If
         Catch ex As Exception

@@ -59,7 +59,9 @@ Public Class Form7Tests
                               AddHandler apertura.PrintDocument1.PrintPage, Sub(s, e) If Not e.HasMorePages Then paginas += 1
                               apertura.ConfigurarPáginaToolStripMenuItem.PerformClick()
                               apertura.VistaPreeeliminarToolStripMenuItem.PerformClick()
+                              Dim antes As Integer = PdfsImpresos()
                               apertura.ImprimirToolStripMenuItem1.PerformClick()
+                              EsperaPdf(antes)
                               Assert.Equal(2, paginas)
                               Assert.Equal(3, dialogos.Mensajes.Count)
                           End Using

@@ -21,7 +21,9 @@ Public Class InformesTests
                               impresion.Button1.PerformClick()
                               Assert.Equal(3, paginas)
                               impresion.Button2.PerformClick()
+                              Dim antes As Integer = PdfsImpresos()
                               impresion.Button3.PerformClick()
+                              EsperaPdf(antes)
                               Assert.Equal(6, paginas)
                               Assert.Equal(3, dialogos.Mensajes.Count)
                           End Using
@@ -94,7 +96,9 @@ Public Class InformesTests
                               AddHandler resumen.PrintDocument1.PrintPage, Sub(s, e) paginas += 1
                               resumen.ConfigurarPáginaToolStripMenuItem.PerformClick()
                               resumen.VistaPreliminarToolStripMenuItem.PerformClick()
+                              Dim antes As Integer = PdfsImpresos()
                               resumen.ImprimirToolStripMenuItem1.PerformClick()
+                              EsperaPdf(antes)
                               Assert.Equal(2, paginas)
 
                               ' Sin líneas en centroco, reagrupar deja la grilla vacía y no hay nada que exportar.

@@ -80,6 +80,21 @@ Public Module Soporte
         Return principal
     End Function
 
+    ''' <summary>Cuántos PDF dejó la impresora PDF (cups-pdf) en ~/PDF.</summary>
+    Friend Function PdfsImpresos() As Integer
+        Dim salida As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Return If(Directory.Exists(salida), Directory.GetFiles(salida, "*.pdf").Length, 0)
+    End Function
+
+    ''' <summary>Espera hasta 30 segundos a que la impresora PDF deje un archivo más.</summary>
+    Friend Sub EsperaPdf(ByVal antes As Integer)
+        Dim limite As Date = Now.AddSeconds(30)
+        While PdfsImpresos() <= antes AndAlso Now < limite
+            Thread.Sleep(250)
+        End While
+        Assert.True(PdfsImpresos() > antes, "La impresora PDF no dejó ningún archivo")
+    End Sub
+
     ''' <summary>Ejecuta SQL con el mismo ADODB que usa el programa y da las filas de un select.</summary>
     Friend Function BaseDatos(ByVal texto As String) As List(Of Dictionary(Of String, Object))
         Dim conexion As New ADODB.Connection
