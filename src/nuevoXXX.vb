@@ -424,8 +424,8 @@ Public Class nuevoXXX
         e.Graphics.DrawString("CELULAR", fuente8, Brushes.Black, 45, linea - 20)
         e.Graphics.DrawString("USUARIO", fuente8, Brushes.Black, 90, linea - 20)
         e.Graphics.DrawString(DataGridView1.Columns(2).HeaderText.ToString, fuente8, Brushes.Black, 280, linea - 20)
-        e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 360, linea - 30, drawformat)
-        e.Graphics.DrawString("FAM.", fuente8, Brushes.Black, 360, linea - 20, drawformat)
+        e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 370, linea - 30, drawformat)
+        e.Graphics.DrawString("FAM.", fuente8, Brushes.Black, 370, linea - 20, drawformat)
         e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 400, linea - 30, drawformat)
         e.Graphics.DrawString("INCLU.", fuente8, Brushes.Black, 400, linea - 20, drawformat)
 
@@ -494,7 +494,7 @@ Public Class nuevoXXX
                         End If
                     Case 3
                         If reglon <> DataGridView1.Rows.Count - 1 Then
-                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 360, linea, drawformat)
+                            e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 370, linea, drawformat)
                         End If
                     Case 4
                         If reglon <> DataGridView1.Rows.Count - 1 Then
