@@ -48,8 +48,10 @@ Module resumen
             rs.MoveNext()
         End While
 
-        ' La tabla se crea con el nombre de la salida y queda en la salida con extensión .DBF.
+        ' La tabla se crea con el nombre de la salida y queda en la salida con extensión .DBF, en
+        ' lugar de la que hubiera.
         Dim tabla As String = Path.GetFileName(salida)
+        File.Delete(salida & ".DBF")
         Dim columnas As String = "CELULAR NUMBER"
         For i As Integer = 3 To 19
             columnas &= ", SUM_EXP_" & i & " NUMBER"
@@ -71,9 +73,6 @@ Module resumen
             inserta.Execute()
         End If
         condbf.Close()
-        If Path.Combine(carpeta, tabla & ".dbf") <> salida & ".DBF" Then
-            File.Delete(salida & ".DBF")
-            File.Move(Path.Combine(carpeta, tabla & ".dbf"), salida & ".DBF")
-        End If
+        File.Move(Path.Combine(carpeta, tabla & ".dbf"), salida & ".DBF")
     End Sub
 End Module
