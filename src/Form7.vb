@@ -68,13 +68,13 @@ Public Class Form7
 
     ''' <summary>
     ''' Mono's DataGridView never raises CellContentDoubleClick, so the double-click on the cell is
-    ''' handled instead.
+    ''' handled instead; unlike the content event it also comes from the header row, which is left out.
     ''' </summary>
     Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
 
         ' Only the CONCEPTO column reacts. Label1 gets the concept and Label2 the subgroup of the
         ' clicked row, and both are set before detalleconceptos is shown.
-        If e.ColumnIndex = 2 Then
+        If e.ColumnIndex = 2 And e.RowIndex >= 0 Then
             Label1.Text = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString
             Label2.Text = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex - 1).Value.ToString
             detalleconceptos.Show()
