@@ -50,11 +50,12 @@ Public Class Form7
 
 
         ' Writes into the appended totals row (cells 3 to 6) as strings. The print code converts
-        ' them back to numbers when it rounds them.
-        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(3).Value = rs.Fields("neto").Value.ToString
-        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value = rs.Fields("DESCTO").Value.ToString
-        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = rs.Fields("iva").Value.ToString
-        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value = rs.Fields("total").Value.ToString
+        ' them back to numbers when it rounds them. With no line in centroco the sums are null and
+        ' the totals are 0.
+        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(3).Value = If(IsDBNull(rs.Fields("neto").Value), "0", rs.Fields("neto").Value.ToString)
+        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Value = If(IsDBNull(rs.Fields("DESCTO").Value), "0", rs.Fields("DESCTO").Value.ToString)
+        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Value = If(IsDBNull(rs.Fields("iva").Value), "0", rs.Fields("iva").Value.ToString)
+        Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(6).Value = If(IsDBNull(rs.Fields("total").Value), "0", rs.Fields("total").Value.ToString)
         Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(3).Style.Font = New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(4).Style.Font = New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
         Me.DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(5).Style.Font = New Font("Microsoft Sans Serif", 8, FontStyle.Bold)
@@ -179,7 +180,7 @@ Public Class Form7
         Dim random As New Random
 
         SaveFileDialog1.DefaultExt = "xls"
-        SaveFileDialog1.Filter = "Archivos de Microsoft Excel |(*.xls)"
+        SaveFileDialog1.Filter = "Archivos de Microsoft Excel (*.xls)|*.xls"
         Dim fecha As String
         Dim dia As String
         Dim mes As String
@@ -200,46 +201,49 @@ Public Class Form7
         fecha = dia & "-" & mes & "-" & año
         SaveFileDialog1.FileName = "AperturaPorConceptos_" & fecha & ".xls"
 
-        If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            If SaveFileDialog1.FileName <> "" Then
-                Windows.Forms.Cursor.Current = Cursors.WaitCursor
-                For i As Integer = 0 To DataGridView1.ColumnCount - 1
-                    ' Row 1 of the sheet holds the column names, so grid row i goes to sheet row
-                    ' i+2.
-                    oSheet.Cells(1, i + 1) = DataGridView1.Columns(i).Name.ToString
-                    oSheet.Cells(1, i + 1).Font.Bold = True
-                Next
-                For i As Integer = 0 To DataGridView1.RowCount - 1
-                    For j As Integer = 0 To DataGridView1.ColumnCount - 1
-                        ' Columns 3 to 6 hold amounts. A null amount is written as 0, and other
-                        ' amounts get the format "0", so Excel shows whole numbers.
-                        If j > 2 Then
-                            If DataGridView1.Item(j, i).Value Is DBNull.Value Then
-                                oSheet.Cells(i + 2, j + 1) = 0
+        Try
+            If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+                If SaveFileDialog1.FileName <> "" Then
+                    Windows.Forms.Cursor.Current = Cursors.WaitCursor
+                    For i As Integer = 0 To DataGridView1.ColumnCount - 1
+                        ' Row 1 of the sheet holds the column names, so grid row i goes to sheet row
+                        ' i+2.
+                        oSheet.Cells(1, i + 1) = DataGridView1.Columns(i).Name.ToString
+                        oSheet.Cells(1, i + 1).Font.Bold = True
+                    Next
+                    For i As Integer = 0 To DataGridView1.RowCount - 1
+                        For j As Integer = 0 To DataGridView1.ColumnCount - 1
+                            ' Columns 3 to 6 hold amounts. A null amount is written as 0, and other
+                            ' amounts get the format "0", so Excel shows whole numbers.
+                            If j > 2 Then
+                                If DataGridView1.Item(j, i).Value Is DBNull.Value Then
+                                    oSheet.Cells(i + 2, j + 1) = 0
+                                Else
+                                    oSheet.Cells(i + 2, j + 1) = DataGridView1.Item(j, i).Value
+                                    oSheet.Cells(i + 2, j + 1).numberformat = "0"
+                                End If
                             Else
                                 oSheet.Cells(i + 2, j + 1) = DataGridView1.Item(j, i).Value
-                                oSheet.Cells(i + 2, j + 1).numberformat = "0"
                             End If
-                        Else
-                            oSheet.Cells(i + 2, j + 1) = DataGridView1.Item(j, i).Value
-                        End If
-                        oSheet.Columns(j + 1).AutoFit()
+                            oSheet.Columns(j + 1).AutoFit()
+                        Next
                     Next
-                Next
-                oSheet.SaveAs(SaveFileDialog1.FileName.ToString)
-                MessageBox.Show("Archivo Guardado", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Else
-                MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    oSheet.SaveAs(SaveFileDialog1.FileName.ToString)
+                    MessageBox.Show("Archivo Guardado", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
             End If
-        End If
-        ' Excel is closed and its objects released whether the file was saved, no name was given
-        ' or the dialog was cancelled.
-        oBook.Close()
-        oExcel.Quit()
-        releaseObject(oExcel)
-        releaseObject(oBook)
-        releaseObject(oSheet)
-        Me.Cursor = Cursors.Default
+        Finally
+            ' Excel is closed and its objects released whether the file was saved, no name was
+            ' given, the dialog was cancelled or the save failed.
+            oBook.Close()
+            oExcel.Quit()
+            releaseObject(oExcel)
+            releaseObject(oBook)
+            releaseObject(oSheet)
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
     ''' <summary>
@@ -308,8 +312,8 @@ Public Class Form7
         e.Graphics.DrawString("RESUMEN DE CONSUMO GENERAL- APERTURA POR CONCEPTOS", fTitulo2, System.Drawing.Brushes.Black, 40, 40)
 
         e.Graphics.DrawString("Fecha Reporte", fTitulo, System.Drawing.Brushes.Black, 40, 60)
-        ' Takes the first 10 characters of today's date as text in the current culture.
-        e.Graphics.DrawString(": " & DateTime.Today.ToString.Substring(0, 10), fTitulo, System.Drawing.Brushes.Black, 150, 60)
+        ' Today's date in the current culture's short format.
+        e.Graphics.DrawString(": " & DateTime.Today.ToShortDateString, fTitulo, System.Drawing.Brushes.Black, 150, 60)
 
         e.Graphics.DrawString("Cliente", fTitulo, System.Drawing.Brushes.Black, 40, 80)
         e.Graphics.DrawString(": " & ConsumoGeneral.Label2.Text, fTitulo, System.Drawing.Brushes.Black, 150, 80)
@@ -430,15 +434,18 @@ Public Class Form7
         e.Graphics.DrawString("Cybeno - Cuenta Fácil ", fTitulo, System.Drawing.Brushes.Black, 43, 1020)
         e.Graphics.DrawString("Página " & pag.ToString, fTitulo, System.Drawing.Brushes.Black, 350, 1020)
         ' total is minus the number of group heading lines printed on this page. For example, 3
-        ' headings make total -3, so another page is requested while 31 or more rows remain.
+        ' headings make total -3: the page held 31 rows, and another page is requested while 31
+        ' or more rows remained.
         If conteofilas >= 34 + total Then
             e.HasMorePages = True
-            conteofilas = conteofilas - 34
+            conteofilas = conteofilas - (34 + total)
         Else
             e.HasMorePages = False
-            ' Resetting the position lets a later preview or print start again from the first row.
+            ' Resetting the position and the page number lets a later preview or print, such as the
+            ' preview's own print button, start again from the first row on page 1.
             reglon = 0
             columna = 0
+            pag = 0
             conteofilas = conteofilas2
         End If
 

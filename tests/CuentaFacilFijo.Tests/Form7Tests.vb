@@ -69,6 +69,29 @@ Public Class Form7Tests
     End Sub
 
     <Fact>
+    Public Sub VistaPreliminarPaginaTodasLasFilasConTotalesVacios()
+        EnProceso(Me, Sub()
+                          Using dialogos As New Dialogos
+                              ' 16 grupos de un concepto y uno de 35: la primera página lleva 17 filas y 17
+                              ' encabezados, la segunda 34 filas y la tercera las 15 restantes. Sin líneas en
+                              ' centroco los totales quedan vacíos.
+                              Dim filas = Enumerable.Range(1, 16).Select(Function(g) "(56912345671, '00.- Grupo " & g.ToString("00") & "', 'X', 'C', 100, 0)").Concat(
+                                          Enumerable.Range(1, 35).Select(Function(c) "(56912345671, '00.- Grupo Z', 'X', 'C" & c.ToString("00") & "', 100, 0)"))
+                              Dim apertura = AbreApertura(dialogos, Sub()
+                                                                        BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " & String.Join(",", filas))
+                                                                        BaseDatos("update centroco set numero = ''")
+                                                                    End Sub)
+                              Assert.Equal(66, apertura.DataGridView1.Rows.Count)
+                              Dim paginas As Integer = 0
+                              AddHandler apertura.PrintDocument1.PrintPage, Sub(s, e) paginas += 1
+                              apertura.VistaPreeeliminarToolStripMenuItem.PerformClick()
+                              Assert.Equal(3, paginas)
+                              Assert.Equal(1, dialogos.Mensajes.Count)
+                          End Using
+                      End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ExportaLaGrillaAXls()
         EnProceso(Me, Sub()
                           Using dialogos As New Dialogos
