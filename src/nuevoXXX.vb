@@ -197,7 +197,7 @@ Public Class nuevoXXX
         Dim i, j As Integer
 
         SaveFileDialog1.DefaultExt = "xls"
-        SaveFileDialog1.Filter = "Archivos de Microsoft Excel |(*.xls)"
+        SaveFileDialog1.Filter = "Archivos de Microsoft Excel (*.xls)|*.xls"
 
         ' Zero-pads day and month so the suggested name reads dd-mm-yyyy. For example, day 5 of
         ' month 3 gives "05-03-" followed by the year.
@@ -219,72 +219,74 @@ Public Class nuevoXXX
 
         SaveFileDialog1.FileName = "Resumen_General_" & rutafinal & ".xls"
 
-        If SaveFileDialog1.ShowDialog = DialogResult.OK Then
-            If SaveFileDialog1.FileName <> "" Then
+        Try
+            If SaveFileDialog1.ShowDialog = DialogResult.OK Then
+                If SaveFileDialog1.FileName <> "" Then
 
-                Cursor.Current = Cursors.WaitCursor
-                For i = 0 To DataGridView1.ColumnCount - 1
-                    sheet.Cells(1, i + 1) = DataGridView1.Columns(i).HeaderText.ToString
-                    sheet.Cells(1, i + 1).Font.Bold = True
-                Next
-                For i = 0 To DataGridView1.RowCount - 1
-                    For j = 0 To DataGridView1.ColumnCount - 1
-                        ' The empty Catch lets cells without a value, such as the blank minute
-                        ' cells of the TOTAL row, leave the sheet cell empty instead of stopping
-                        ' the export.
-                        Try
-                            ' A cell reading "0" is written as the number 0. Columns 3, 4, 7 and 8
-                            ' get a leading apostrophe so Excel stores the text as shown instead
-                            ' of converting it. Columns from 9 on are written as values with
-                            ' number format "0".
-                            If DataGridView1(j, i).Value.ToString = "0" Then
-                                sheet.Cells(i + 2, j + 1) = 0
-
-                            ElseIf j = 3 Or j = 4 Or j = 7 Or j = 8 Then
-                                '0   CELULAR
-                                '1   USUARIO
-                                '2   CENTRO DE COSTO
-                                '3   MIN. FAMILIARES
-                                '4   MIN. INCLUIDOS
-                                '5   MIN. ADICIONALES
-                                '6   MENSAJERIA
-                                '7   KB ADICIONALES
-                                '8   MIN. LDI
-                                '9   MIN. ROAMING
-
-                                sheet.Cells(i + 2, j + 1) = "'" & DataGridView1(j, i).Value
-                            ElseIf j >= 9 Then
-
-
-                                sheet.Cells(i + 2, j + 1) = DataGridView1(j, i).Value
-
-                                sheet.Cells(i + 2, j + 1).numberformat = "0"
-                            Else
-                                sheet.Cells(i + 2, j + 1) = DataGridView1(j, i).Value
-
-                            End If
-                        Catch ex As Exception
-                        End Try
-
+                    Cursor.Current = Cursors.WaitCursor
+                    For i = 0 To DataGridView1.ColumnCount - 1
+                        sheet.Cells(1, i + 1) = DataGridView1.Columns(i).HeaderText.ToString
+                        sheet.Cells(1, i + 1).Font.Bold = True
                     Next
-                Next
+                    For i = 0 To DataGridView1.RowCount - 1
+                        For j = 0 To DataGridView1.ColumnCount - 1
+                            ' The empty Catch lets cells without a value, such as the blank minute
+                            ' cells of the TOTAL row, leave the sheet cell empty instead of stopping
+                            ' the export.
+                            Try
+                                ' A cell reading "0" is written as the number 0. The minute columns 3,
+                                ' 4, 5, 8 and 9 get a leading apostrophe so Excel stores the text as
+                                ' shown instead of converting it. Columns from 10 on are written as
+                                ' values with number format "0".
+                                If DataGridView1(j, i).Value.ToString = "0" Then
+                                    sheet.Cells(i + 2, j + 1) = 0
 
-                sheet.SaveAs(SaveFileDialog1.FileName.ToString)
-                Cursor = Cursors.Default
-                MessageBox.Show("Archivo Guardado", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Else
-                MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                                ElseIf j = 3 Or j = 4 Or j = 5 Or j = 8 Or j = 9 Then
+                                    '0   CELULAR
+                                    '1   USUARIO
+                                    '2   CENTRO DE COSTO
+                                    '3   MIN. FAMILIARES
+                                    '4   MIN. INCLUIDOS
+                                    '5   MIN. ADICIONALES
+                                    '6   MENSAJERIA
+                                    '7   KB ADICIONALES
+                                    '8   MIN. LDI
+                                    '9   MIN. ROAMING
+
+                                    sheet.Cells(i + 2, j + 1) = "'" & DataGridView1(j, i).Value
+                                ElseIf j >= 10 Then
+
+
+                                    sheet.Cells(i + 2, j + 1) = DataGridView1(j, i).Value
+
+                                    sheet.Cells(i + 2, j + 1).numberformat = "0"
+                                Else
+                                    sheet.Cells(i + 2, j + 1) = DataGridView1(j, i).Value
+
+                                End If
+                            Catch ex As Exception
+                            End Try
+
+                        Next
+                    Next
+
+                    sheet.SaveAs(SaveFileDialog1.FileName.ToString)
+                    Cursor = Cursors.Default
+                    MessageBox.Show("Archivo Guardado", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Else
+                    MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
             End If
-        End If
+        Finally
+            ' Runs on every path, including a cancelled dialog, an empty file name or a failed save.
+            book.Close()
+            app.Quit()
 
-        ' Runs on every path, including a cancelled dialog or an empty file name.
-        book.Close()
-        app.Quit()
-
-        releaseObject(app)
-        releaseObject(book)
-        releaseObject(sheet)
-        Cursor = Cursors.Default
+            releaseObject(app)
+            releaseObject(book)
+            releaseObject(sheet)
+            Cursor = Cursors.Default
+        End Try
     End Sub
     ''' <summary>
     ''' Releases the COM wrapper for an Excel object. Any error is ignored, and a full garbage
@@ -386,9 +388,8 @@ Public Class nuevoXXX
 
         e.Graphics.DrawString("RESUMEN GENERAL", fuentetit, Brushes.Black, 40, 20)
         e.Graphics.DrawString("Fecha Reporte", fuentereg, Brushes.Black, 40, 40)
-        ' Keeps the first 10 characters of the current culture's date-and-time text. That is the
-        ' whole date only for 10-character formats such as dd-MM-yyyy.
-        e.Graphics.DrawString(": " & Date.Today.ToString.Substring(0, 10), fuentereg, Brushes.Black, 150, 40)
+        ' Today's date in the current culture's short format.
+        e.Graphics.DrawString(": " & Date.Today.ToShortDateString, fuentereg, Brushes.Black, 150, 40)
 
         'Obteniendo información del encabezado
 
@@ -473,10 +474,10 @@ Public Class nuevoXXX
                         e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 45, linea)
 
                     Case 1
-                        ' The last grid row is the TOTAL row from load, and its cells 1 to 9 were
-                        ' never set. Their Value is Nothing and ToString on it would throw, so
-                        ' these columns are skipped for that row.
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        ' The TOTAL row from load has cells 1 to 9 never set. Their Value is
+                        ' Nothing and ToString on it would throw, so these columns are skipped for
+                        ' that row. Regrouping leaves no TOTAL row, so every row prints whole.
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             ' Names longer than 39 characters print as their first 38. A
                             ' 45-character name shows 38 characters, while a 39-character one
                             ' prints whole.
@@ -489,43 +490,43 @@ Public Class nuevoXXX
                         End If
 
                     Case 2
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 280, linea)
                         End If
                     Case 3
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 370, linea, drawformat)
                         End If
                     Case 4
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 400, linea, drawformat)
 
                         End If
 
                     Case 5
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 440, linea, drawformat)
 
                         End If
 
                     Case 6
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 480, linea, drawformat)
 
                         End If
                     Case 7
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 520, linea, drawformat)
 
                         End If
                     Case 8
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 560, linea, drawformat)
 
                         End If
                     Case 9
 
-                        If reglon <> DataGridView1.Rows.Count - 1 Then
+                        If DataGridView1(0, reglon).Value <> "TOTAL" Then
                             e.Graphics.DrawString(DataGridView1(columna, reglon).Value.ToString, fuente9, Brushes.Black, 600, linea, drawformat)
 
                         End If
@@ -571,8 +572,8 @@ Public Class nuevoXXX
         e.Graphics.DrawString("Página " & pag.ToString, fuentereg, Brushes.Black, 350, 770)
 
         ' conteofilas counts the rows still to print and drops by 30 per page. With 75 rows it
-        ' goes 75, 45, 15, giving pages of 30, 30 and 15. The final page resets reglon and
-        ' conteofilas so the next preview or print starts again from row 0.
+        ' goes 75, 45, 15, giving pages of 30, 30 and 15. The final page resets reglon, pag and
+        ' conteofilas so the next preview or print starts again from row 0 on page 1.
         If conteofilas > 30 Then
             e.HasMorePages = True
             conteofilas = conteofilas - 30
@@ -580,6 +581,7 @@ Public Class nuevoXXX
             e.HasMorePages = False
             reglon = 0
             columna = 0
+            pag = 0
             conteofilas = conteofilas2
         End If
 
