@@ -6,6 +6,8 @@ Public Class imprimetodo
     Private conteofilas As Integer
     Private conteofilas2 As Integer
     Private grupos As String = " "
+    ' Indexes 0 to 3 hold neto, descto, iva and total of the line being printed.
+    Private incremento(3) As Integer
     Private ggg As String = " "
     Dim ii As New item
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -40,9 +42,9 @@ Public Class imprimetodo
     End Sub
 
     ''' <summary>
-    ''' Each call prints one line's summary. rs is shared across calls and must already sit on that
-    ''' line's first row; it is left on the next line's first row, or at EOF. The query must return
-    ''' at least one row.
+    ''' Each call prints one line's summary, or the part of it that fits the page. rs is shared across
+    ''' calls and must already sit on the row to print; it is left on the next row, or back on the
+    ''' first row after the last page. The query must return at least one row.
     ''' </summary>
     Private Sub pdoc_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -69,9 +71,8 @@ Public Class imprimetodo
 
         e.Graphics.DrawString("RESUMEN DE CONSUMO", fuente1, Brushes.Black, 40, 40)
         e.Graphics.DrawString("Fecha Reporte", fuente, Brushes.Black, 40, 60)
-        ' Keeps the first 10 characters of the culture's date string, the date part in formats
-        ' like dd/MM/yyyy.
-        e.Graphics.DrawString(": " & Date.Today.ToString.Substring(0, 10), fuente, Brushes.Black, 150, 60)
+        ' Today's date in the culture's short format, such as dd/MM/yyyy.
+        e.Graphics.DrawString(": " & Date.Today.ToShortDateString, fuente, Brushes.Black, 150, 60)
         e.Graphics.DrawString("Cliente", fuente, Brushes.Black, 40, 80)
         e.Graphics.DrawString(": " & inicial.Label2.Text, fuente, Brushes.Black, 150, 80)
         e.Graphics.DrawString("Código Cliente", fuente, Brushes.Black, 40, 100)
@@ -99,9 +100,6 @@ Public Class imprimetodo
         e.Graphics.DrawString("DESCTO", fuente3, Brushes.Black, 680, primer_y - 40, centrar)
         e.Graphics.DrawString("IVA", fuente3, Brushes.Black, 740, primer_y - 40, centrar)
         e.Graphics.DrawString("TOTAL", fuente3, Brushes.Black, 800, primer_y - 40, centrar)
-        ' Indexes 0 to 3 hold neto, descto, iva and total. They are local, so the sums restart for
-        ' each line.
-        Dim incremento(3) As Integer
         ' Resetting ggg on every page makes the first group heading always print. Later headings
         ' print only when grupo changes.
         ggg = " "
@@ -109,6 +107,12 @@ Public Class imprimetodo
         ' Rows of one line must be consecutive in rs. A change in celular ends this page, so rows
         ' arriving apart would print the same line on several pages.
         While (grupos = rs.Fields("celular").Value.ToString)
+            ' A line with more rows than the page holds goes on on the next page, where the sums
+            ' carry on.
+            If primer_y + 60 > margenArri + altoHoja_imprc Then
+                e.HasMorePages = True
+                Exit Sub
+            End If
             While (columnas < 8)
                 Select Case columnas
                     Case 0
@@ -177,6 +181,8 @@ linea:
         e.Graphics.DrawString(Format(Math.Round(incremento(1)), "##,##0"), fuente3, Brushes.Black, 680, primer_y, centrar)
         e.Graphics.DrawString(Format(Math.Round(incremento(2)), "##,##0"), fuente3, Brushes.Black, 740, primer_y, centrar)
         e.Graphics.DrawString(Format(Math.Round(incremento(3)), "##,##0"), fuente3, Brushes.Black, 800, primer_y, centrar)
+        ' The sums restart for each line.
+        ReDim incremento(3)
         ' rs is already on the next line's first row, so the next PrintPage call starts there.
         If Not rs.EOF Then
             grupos = rs.Fields("celular").Value.ToString
@@ -185,6 +191,8 @@ linea:
             primer_y = 200
         Else
             e.HasMorePages = False
+            ' Back on the first row, so the preview's own print button prints every line again.
+            rs.MoveFirst()
         End If
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
@@ -209,13 +217,16 @@ linea:
         Me.rs = comdbf.Execute
         PrintDialog1.Document = PrintDocument1
 
-        If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            ' Mono's preview leaves its own print controller on the document; this one prints.
-            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
-            PrintDocument1.Print()
-        End If
-        ' Print runs the PrintPage calls before returning, so the connection is closed only
-        ' afterwards.
-        condbf.Close()
+        Try
+            If PrintDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                ' Mono's preview leaves its own print controller on the document; this one prints.
+                PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
+                PrintDocument1.Print()
+            End If
+        Finally
+            ' Print runs the PrintPage calls before returning, so the connection is closed only
+            ' afterwards, also when printing fails.
+            condbf.Close()
+        End Try
     End Sub
 End Class

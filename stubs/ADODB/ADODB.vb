@@ -213,6 +213,10 @@ Public Class Recordset
         posicion += 1
     End Sub
 
+    Public Sub MoveFirst()
+        posicion = 0
+    End Sub
+
     Default Public ReadOnly Property Item(ByVal indice As Object) As Field
         Get
             Return Fields(indice)
