@@ -168,10 +168,9 @@ Public Class NuevoMantenedor
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim stw2 As System.IO.StreamWriter
         Dim i As Object
-        ' The count limit is 8, while traducci has six slots. Once all six are named, the loop
-        ' below finds no empty row and updates nothing. The name is still appended to campos.txt
-        ' and shown in the list.
-        If Me.ListBox1.Items.Count < 8 Then
+        ' The count limit is 6, one name for each traducci slot; the loop below gives the name the
+        ' first empty one.
+        If Me.ListBox1.Items.Count < 6 Then
             If Trim(Me.TextBox1.Text) <> "" Then
                 stw2 = New System.IO.StreamWriter(Application.StartupPath & "\campos.txt", True)
                 stw2.WriteLine(TextBox1.Text)
@@ -306,6 +305,8 @@ Public Class NuevoMantenedor
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
+        ' With no field selected there is nothing to show.
+        If Me.ComboBox1.SelectedIndex = -1 Then Exit Sub
         ruta = Application.StartupPath.ToString()
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
@@ -589,39 +590,38 @@ Public Class NuevoMantenedor
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 
-        ' The value lists are deleted before the file check below, so they are emptied even when
-        ' the chosen path does not exist. creaArchivosTexto then recreates only empty campo1 to
-        ' campo6 files.
-        If (System.IO.File.Exists(ruta & "\usuario.txt")) Then
-            System.IO.File.Delete(ruta & "\usuario.txt")
-        End If
-
-        If (System.IO.File.Exists(ruta & "\centrocosto.txt")) Then
-            System.IO.File.Delete(ruta & "\centrocosto.txt")
-        End If
-
-        If (System.IO.File.Exists(ruta & "\campo1.txt")) Then
-            System.IO.File.Delete(ruta & "\campo1.txt")
-        End If
-
-        If (System.IO.File.Exists(ruta & "\campo2.txt")) Then
-            System.IO.File.Delete(ruta & "\campo2.txt")
-        End If
-        If (System.IO.File.Exists(ruta & "\campo3.txt")) Then
-            System.IO.File.Delete(ruta & "\campo3.txt")
-        End If
-        If (System.IO.File.Exists(ruta & "\campo4.txt")) Then
-            System.IO.File.Delete(ruta & "\campo4.txt")
-        End If
-        If (System.IO.File.Exists(ruta & "\campo5.txt")) Then
-            System.IO.File.Delete(ruta & "\campo5.txt")
-        End If
-        If (System.IO.File.Exists(ruta & "\campo6.txt")) Then
-            System.IO.File.Delete(ruta & "\campo6.txt")
-        End If
-        Call creaArchivosTexto()
-
+        ' The value lists are deleted only when the chosen path exists. creaArchivosTexto then
+        ' recreates empty campo1 to campo6 files, which the load refills.
         If (System.IO.File.Exists(Me.TextBox3.Text)) Then
+            If (System.IO.File.Exists(ruta & "\usuario.txt")) Then
+                System.IO.File.Delete(ruta & "\usuario.txt")
+            End If
+
+            If (System.IO.File.Exists(ruta & "\centrocosto.txt")) Then
+                System.IO.File.Delete(ruta & "\centrocosto.txt")
+            End If
+
+            If (System.IO.File.Exists(ruta & "\campo1.txt")) Then
+                System.IO.File.Delete(ruta & "\campo1.txt")
+            End If
+
+            If (System.IO.File.Exists(ruta & "\campo2.txt")) Then
+                System.IO.File.Delete(ruta & "\campo2.txt")
+            End If
+            If (System.IO.File.Exists(ruta & "\campo3.txt")) Then
+                System.IO.File.Delete(ruta & "\campo3.txt")
+            End If
+            If (System.IO.File.Exists(ruta & "\campo4.txt")) Then
+                System.IO.File.Delete(ruta & "\campo4.txt")
+            End If
+            If (System.IO.File.Exists(ruta & "\campo5.txt")) Then
+                System.IO.File.Delete(ruta & "\campo5.txt")
+            End If
+            If (System.IO.File.Exists(ruta & "\campo6.txt")) Then
+                System.IO.File.Delete(ruta & "\campo6.txt")
+            End If
+            Call creaArchivosTexto()
+
             ' Any running compara is stopped before centroco.dbf is deleted and rebuilt below.
             mata_compara()
             Dim cam As String

@@ -145,6 +145,8 @@ Public Class MantenedorTests
 
                               mantenedor.TextBox3.Text = Path.Combine(Carpeta, "no-existe.xls")
                               mantenedor.Button7.PerformClick()
+                              ' Una planilla que no existe no toca las listas de valores.
+                              Assert.Equal({"Ventas", "Finanzas"}, File.ReadAllLines(Path.Combine(Carpeta, "campo1.txt")))
                               Assert.Equal({"Existen 2 Telefonos no considerados en su Archivo de Carga Masiva los que deberá asociar manualmente", "Archivo no Existe"}, dialogos.Mensajes.ToArray())
                           End Using
                       End Sub)
