@@ -20,12 +20,21 @@ Public Class InformesTests
                               AddHandler impresion.PrintDocument1.PrintPage, Sub(s, e) paginas += 1
                               impresion.Button1.PerformClick()
                               Assert.Equal(3, paginas)
+                              ' El botón de imprimir de la vista preliminar vuelve a empezar por la primera línea.
+                              impresion.PrintDocument1.PrintController = New System.Drawing.Printing.PreviewPrintController
+                              impresion.PrintDocument1.Print()
+                              Assert.Equal(6, paginas)
                               impresion.Button2.PerformClick()
                               Dim antes As Integer = PdfsImpresos()
                               impresion.Button3.PerformClick()
                               EsperaPdf(antes)
-                              Assert.Equal(6, paginas)
+                              Assert.Equal(9, paginas)
                               Assert.Equal(3, dialogos.Mensajes.Count)
+                              ' La línea que no cabe en una página sigue en la siguiente.
+                              BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " &
+                                        String.Join(",", Enumerable.Range(1, 45).Select(Function(c) "(56912345671, '10.- Varios', 'X', 'C" & c.ToString("00") & "', 100, 0)")))
+                              impresion.Button1.PerformClick()
+                              Assert.Equal(13, paginas)
                           End Using
                       End Sub)
     End Sub
@@ -75,6 +84,14 @@ Public Class InformesTests
                                   despues(2) = antes(r)(2)
                                   Assert.Equal(antes(r), despues)
                               Next
+                              ' Sin fila TOTAL, la última línea se imprime entera: sus minutos (x 300 a 610) en la
+                              ' tercera fila, y = 200.
+                              resumen.VistaPreliminarToolStripMenuItem.PerformClick()
+                              Dim vista As New System.Drawing.Printing.PreviewPrintController
+                              resumen.PrintDocument1.PrintController = vista
+                              resumen.PrintDocument1.Print()
+                              Dim pagina = CType(vista.GetPreviewPageInfo()(0).Image, System.Drawing.Bitmap)
+                              Assert.Contains(Enumerable.Range(300, 310), Function(x) Enumerable.Range(200, 12).Any(Function(y) pagina.GetPixel(x, y).R < 128))
                           End Using
                       End Sub)
     End Sub
