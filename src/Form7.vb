@@ -234,6 +234,9 @@ Public Class Form7
                     MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If
+        Catch ex As Exception
+            ' A failed save, such as a file open elsewhere, is reported and the program goes on.
+            MessageBox.Show("No se pudo guardar el archivo: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Excel is closed and its objects released whether the file was saved, no name was
             ' given, the dialog was cancelled or the save failed.
@@ -434,9 +437,9 @@ Public Class Form7
         e.Graphics.DrawString("Cybeno - Cuenta Fácil ", fTitulo, System.Drawing.Brushes.Black, 43, 1020)
         e.Graphics.DrawString("Página " & pag.ToString, fTitulo, System.Drawing.Brushes.Black, 350, 1020)
         ' total is minus the number of group heading lines printed on this page. For example, 3
-        ' headings make total -3: the page held 31 rows, and another page is requested while 31
-        ' or more rows remained.
-        If conteofilas >= 34 + total Then
+        ' headings make total -3: the page held 31 rows, and another page is requested while more
+        ' than 31 rows remained.
+        If conteofilas > 34 + total Then
             e.HasMorePages = True
             conteofilas = conteofilas - (34 + total)
         Else

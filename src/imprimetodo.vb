@@ -223,10 +223,12 @@ linea:
                 PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
                 PrintDocument1.Print()
             End If
-        Finally
-            ' Print runs the PrintPage calls before returning, so the connection is closed only
-            ' afterwards, also when printing fails.
-            condbf.Close()
+        Catch ex As Exception
+            MsgBox("Se produjo un error al intentar cargar el documento para la Impresión. " & _
+            "Asegúrese de que usted tiene actualmente acceso a una impresora. Una impresora debe estar conectada y accesible para la vista preliminar para trabajar.", MsgBoxStyle.OkOnly, Me.Text)
         End Try
+        ' Print runs the PrintPage calls before returning, so the connection is closed only
+        ' afterwards, also when printing fails.
+        condbf.Close()
     End Sub
 End Class

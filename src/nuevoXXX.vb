@@ -277,6 +277,9 @@ Public Class nuevoXXX
                     MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If
+        Catch ex As Exception
+            ' A failed save, such as a file open elsewhere, is reported and the program goes on.
+            MessageBox.Show("No se pudo guardar el archivo: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             ' Runs on every path, including a cancelled dialog, an empty file name or a failed save.
             book.Close()

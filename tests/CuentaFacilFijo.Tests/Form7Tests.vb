@@ -87,6 +87,14 @@ Public Class Form7Tests
                               apertura.VistaPreeeliminarToolStripMenuItem.PerformClick()
                               Assert.Equal(3, paginas)
                               Assert.Equal(1, dialogos.Mensajes.Count)
+                              ' Con 10 conceptos más la tercera página queda llena y no le sigue una en blanco.
+                              apertura.Close()
+                              BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " &
+                                        String.Join(",", Enumerable.Range(36, 10).Select(Function(c) "(56912345671, '00.- Grupo Z', 'X', 'C" & c & "', 100, 0)")))
+                              Formas.ConsumoGeneral.Button1.PerformClick()
+                              AddHandler Formas.Form7.PrintDocument1.PrintPage, Sub(s, e) paginas += 1
+                              Formas.Form7.VistaPreeeliminarToolStripMenuItem.PerformClick()
+                              Assert.Equal(6, paginas)
                           End Using
                       End Sub)
     End Sub
@@ -96,6 +104,12 @@ Public Class Form7Tests
         EnProceso(Me, Sub()
                           Using dialogos As New Dialogos
                               Dim apertura = AbreApertura(dialogos)
+                              ' Un archivo que no se puede escribir se avisa y el programa sigue.
+                              Dim otraCarpeta As System.ComponentModel.CancelEventHandler = Sub() apertura.SaveFileDialog1.FileName = Path.Combine(Carpeta, "no-existe", "a.xls")
+                              AddHandler apertura.SaveFileDialog1.FileOk, otraCarpeta
+                              apertura.ExportarAXLSToolStripMenuItem.PerformClick()
+                              RemoveHandler apertura.SaveFileDialog1.FileOk, otraCarpeta
+                              Assert.StartsWith("No se pudo guardar el archivo", dialogos.Mensajes.Last())
                               apertura.ExportarAXLSToolStripMenuItem.PerformClick()
                               Dim archivo As String = Path.Combine(Carpeta, "AperturaPorConceptos_" & Today.ToString("dd-MM-yyyy") & ".xls")
                               Dim hoja = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(archivo).Sheets(1)

@@ -35,6 +35,11 @@ Public Class InformesTests
                                         String.Join(",", Enumerable.Range(1, 45).Select(Function(c) "(56912345671, '10.- Varios', 'X', 'C" & c.ToString("00") & "', 100, 0)")))
                               impresion.Button1.PerformClick()
                               Assert.Equal(13, paginas)
+                              ' Si la impresión falla se avisa, y se puede volver a imprimir.
+                              BaseDatos("update centroco set numero = ''")
+                              impresion.Button3.PerformClick()
+                              impresion.Button3.PerformClick()
+                              Assert.Equal(2, dialogos.Mensajes.Where(Function(m) m.StartsWith("Se produjo un error al intentar cargar el documento para la Impresión")).Count())
                           End Using
                       End Sub)
     End Sub
@@ -102,6 +107,11 @@ Public Class InformesTests
                           Using dialogos As New Dialogos
                               PreparaLineas().Button3.PerformClick()
                               Dim resumen = Formas.nuevoXXX
+                              Dim otraCarpeta As System.ComponentModel.CancelEventHandler = Sub() resumen.SaveFileDialog1.FileName = Path.Combine(Carpeta, "no-existe", "a.xls")
+                              AddHandler resumen.SaveFileDialog1.FileOk, otraCarpeta
+                              resumen.ExportarAXLSToolStripMenuItem.PerformClick()
+                              RemoveHandler resumen.SaveFileDialog1.FileOk, otraCarpeta
+                              Assert.StartsWith("No se pudo guardar el archivo", dialogos.Mensajes.Last())
                               resumen.ExportarAXLSToolStripMenuItem.PerformClick()
                               Dim archivo As String = Path.Combine(Carpeta, "Resumen_General_" & Today.ToString("dd-MM-yyyy") & ".xls")
                               Dim hoja = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(archivo).Sheets(1)
