@@ -75,10 +75,11 @@ Public Class Form7Tests
                               ' 16 grupos de un concepto y uno de 35: la primera página lleva 17 filas y 17
                               ' encabezados, la segunda 34 filas y la tercera las 15 restantes. Sin líneas en
                               ' centroco los totales quedan vacíos.
-                              Dim filas = Enumerable.Range(1, 16).Select(Function(g) "(56912345671, '00.- Grupo " & g.ToString("00") & "', 'X', 'C', 100, 0)").Concat(
-                                          Enumerable.Range(1, 35).Select(Function(c) "(56912345671, '00.- Grupo Z', 'X', 'C" & c.ToString("00") & "', 100, 0)"))
                               Dim apertura = AbreApertura(dialogos, Sub()
-                                                                        BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " & String.Join(",", filas))
+                                                                        For g As Integer = 1 To 16
+                                                                            AgregaConceptos("00.- Grupo " & g.ToString("00"), {1})
+                                                                        Next
+                                                                        AgregaConceptos("00.- Grupo Z", Enumerable.Range(1, 35))
                                                                         BaseDatos("update centroco set numero = ''")
                                                                     End Sub)
                               Assert.Equal(66, apertura.DataGridView1.Rows.Count)
@@ -89,8 +90,7 @@ Public Class Form7Tests
                               Assert.Equal(1, dialogos.Mensajes.Count)
                               ' Con 10 conceptos más la tercera página queda llena y no le sigue una en blanco.
                               apertura.Close()
-                              BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " &
-                                        String.Join(",", Enumerable.Range(36, 10).Select(Function(c) "(56912345671, '00.- Grupo Z', 'X', 'C" & c & "', 100, 0)")))
+                              AgregaConceptos("00.- Grupo Z", Enumerable.Range(36, 10))
                               Formas.ConsumoGeneral.Button1.PerformClick()
                               AddHandler Formas.Form7.PrintDocument1.PrintPage, Sub(s, e) paginas += 1
                               Formas.Form7.VistaPreeeliminarToolStripMenuItem.PerformClick()
@@ -105,10 +105,7 @@ Public Class Form7Tests
                           Using dialogos As New Dialogos
                               Dim apertura = AbreApertura(dialogos)
                               ' Un archivo que no se puede escribir se avisa y el programa sigue.
-                              Dim otraCarpeta As System.ComponentModel.CancelEventHandler = Sub() apertura.SaveFileDialog1.FileName = Path.Combine(Carpeta, "no-existe", "a.xls")
-                              AddHandler apertura.SaveFileDialog1.FileOk, otraCarpeta
-                              apertura.ExportarAXLSToolStripMenuItem.PerformClick()
-                              RemoveHandler apertura.SaveFileDialog1.FileOk, otraCarpeta
+                              ExportaAUnaCarpetaInexistente(apertura.SaveFileDialog1, apertura.ExportarAXLSToolStripMenuItem)
                               Assert.StartsWith("No se pudo guardar el archivo", dialogos.Mensajes.Last())
                               apertura.ExportarAXLSToolStripMenuItem.PerformClick()
                               Dim archivo As String = Path.Combine(Carpeta, "AperturaPorConceptos_" & Today.ToString("dd-MM-yyyy") & ".xls")

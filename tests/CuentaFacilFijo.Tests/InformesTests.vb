@@ -31,8 +31,7 @@ Public Class InformesTests
                               Assert.Equal(9, paginas)
                               Assert.Equal(3, dialogos.Mensajes.Count)
                               ' La línea que no cabe en una página sigue en la siguiente.
-                              BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " &
-                                        String.Join(",", Enumerable.Range(1, 45).Select(Function(c) "(56912345671, '10.- Varios', 'X', 'C" & c.ToString("00") & "', 100, 0)")))
+                              AgregaConceptos("10.- Varios", Enumerable.Range(1, 45))
                               impresion.Button1.PerformClick()
                               Assert.Equal(13, paginas)
                               ' Si la impresión falla se avisa, y se puede volver a imprimir.
@@ -107,10 +106,7 @@ Public Class InformesTests
                           Using dialogos As New Dialogos
                               PreparaLineas().Button3.PerformClick()
                               Dim resumen = Formas.nuevoXXX
-                              Dim otraCarpeta As System.ComponentModel.CancelEventHandler = Sub() resumen.SaveFileDialog1.FileName = Path.Combine(Carpeta, "no-existe", "a.xls")
-                              AddHandler resumen.SaveFileDialog1.FileOk, otraCarpeta
-                              resumen.ExportarAXLSToolStripMenuItem.PerformClick()
-                              RemoveHandler resumen.SaveFileDialog1.FileOk, otraCarpeta
+                              ExportaAUnaCarpetaInexistente(resumen.SaveFileDialog1, resumen.ExportarAXLSToolStripMenuItem)
                               Assert.StartsWith("No se pudo guardar el archivo", dialogos.Mensajes.Last())
                               resumen.ExportarAXLSToolStripMenuItem.PerformClick()
                               Dim archivo As String = Path.Combine(Carpeta, "Resumen_General_" & Today.ToString("dd-MM-yyyy") & ".xls")

@@ -95,6 +95,20 @@ Public Module Soporte
         Assert.True(PdfsImpresos() > antes, "La impresora PDF no dejó ningún archivo")
     End Sub
 
+    ''' <summary>Agrega a la factura DB1 de la línea 56912345671 los conceptos Cnn del grupo, de 100 cada uno.</summary>
+    Friend Sub AgregaConceptos(ByVal grupo As String, ByVal conceptos As IEnumerable(Of Integer))
+        BaseDatos("insert into DB1 (CELULAR, GRUPO, ITEM, CONCEPTO, VALOR, DESCUE) values " &
+                  String.Join(",", conceptos.Select(Function(c) "(56912345671, '" & grupo & "', 'X', 'C" & c.ToString("00") & "', 100, 0)")))
+    End Sub
+
+    ''' <summary>Exporta con el cuadro de guardar apuntando a una carpeta que no existe.</summary>
+    Friend Sub ExportaAUnaCarpetaInexistente(ByVal dialogo As SaveFileDialog, ByVal exportar As ToolStripItem)
+        Dim otraCarpeta As System.ComponentModel.CancelEventHandler = Sub() dialogo.FileName = Path.Combine(Carpeta, "no-existe", "a.xls")
+        AddHandler dialogo.FileOk, otraCarpeta
+        exportar.PerformClick()
+        RemoveHandler dialogo.FileOk, otraCarpeta
+    End Sub
+
     ''' <summary>Ejecuta SQL con el mismo ADODB que usa el programa y da las filas de un select.</summary>
     Friend Function BaseDatos(ByVal texto As String) As List(Of Dictionary(Of String, Object))
         Dim conexion As New ADODB.Connection
