@@ -71,7 +71,7 @@ Public Class Form7
     ''' Mono's DataGridView never raises CellContentDoubleClick, so the double-click on the cell is
     ''' handled instead; unlike the content event it also comes from the header row, which is left out.
     ''' </summary>
-    Private Sub DataGridView1_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
 
         ' Only the CONCEPTO column reacts. Label1 gets the concept and Label2 the subgroup of the
         ' clicked row, and both are set before detalleconceptos is shown.

@@ -281,7 +281,7 @@ Public Class NuevoMantenedor
     ''' also raises TabPage2.Enter when the focus moves inside the tab, which cleared the chosen
     ''' field, so the rebuild follows the tab selection instead.
     ''' </summary>
-    Private Sub TabPage2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
+    Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         If TabControl1.SelectedTab IsNot TabPage2 Then Exit Sub
         Dim centro As Object
         'ARMA LOS COMBOS 
