@@ -177,7 +177,6 @@ Public Class Form7
         oExcel = New Microsoft.Office.Interop.Excel.Application
         oBook = oExcel.Workbooks.Add
         oSheet = oBook.Sheets(1)
-        Dim random As New Random
 
         SaveFileDialog1.DefaultExt = "xls"
         SaveFileDialog1.Filter = "Archivos de Microsoft Excel (*.xls)|*.xls"

@@ -8,8 +8,6 @@ Imports Microsoft.VisualBasic
 
 Public Class NuevoMantenedor
     Private ruta As String
-    Private ccn As New ADODB.Connection
-    Private com As New ADODB.Command
     Private recorre_carga As ADODB.Recordset
     Public lector As ADODB.Recordset
     Public lector2 As ADODB.Recordset
@@ -18,9 +16,7 @@ Public Class NuevoMantenedor
     ''' A call into a method that opens it must come after a Close.
     ''' </summary>
     Private condbf As New ADODB.Connection
-    Private xondbf As New ADODB.Connection
     Private comdbf As New ADODB.Command
-    Private xomdbf As New ADODB.Command
 
     ''' <summary>
     ''' Doubles single quotes so the value can sit inside a quoted SQL literal; for example, it's
@@ -109,7 +105,6 @@ Public Class NuevoMantenedor
             ' branches relaunch compara once per load listed in CARGAS.dbf; the table is created
             ' first only when it is missing.
             If Not System.IO.File.Exists(Application.StartupPath & "\centroco.dbf") Then
-                Dim msgDatos(6) As Object
                 comdbf.CommandText = "create table centroco (numero VARCHAR(15), campo1 varchar(50), campo2 varchar(50), campo3 varchar(50), campo4 varchar(50), campo5 varchar(50), campo6 varchar(50))"
                 comdbf.ActiveConnection = condbf
                 comdbf.Execute()

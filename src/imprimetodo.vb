@@ -3,8 +3,6 @@ Public Class imprimetodo
     Private comdbf As New ADODB.Command
     Private ruta As String
     Private rs As ADODB.Recordset
-    Private conteofilas As Integer
-    Private conteofilas2 As Integer
     Private grupos As String = " "
     ' Indexes 0 to 3 hold neto, descto, iva and total of the line being printed.
     Private incremento(3) As Integer
@@ -57,7 +55,6 @@ Public Class imprimetodo
         Dim Pag As System.Drawing.Printing.PageSettings = PrintDocument1.DefaultPageSettings
         Dim altoHoja_imprc As Integer = Pag.PaperSize.Height - Pag.Margins.Top - Pag.Margins.Bottom
         Dim anchoHoja_imprc As Integer = Pag.PaperSize.Width - Pag.Margins.Left - Pag.Margins.Right
-        Dim margenIzq As Integer = Pag.Margins.Left
         Dim margenArri As Integer = Pag.Margins.Top
         Pag = Nothing
         ' Orientación de hoja para memorizar la altura
@@ -89,8 +86,6 @@ Public Class imprimetodo
         e.Graphics.DrawString(": " & ConsultaporUsuario.Label_fec_emision.Text, fuente, Brushes.Black, 410, 160)
         e.Graphics.DrawLine(Pens.Black, 43, 180, 800, 180)
         Dim primer_y As Integer = 240
-        Dim delta_y As Integer = 45
-        Dim filas As Integer = 0
         Dim columnas As Integer = 0
         centrar = New Drawing.StringFormat
         ' Far alignment makes each x the right edge, so the amounts line up under their headings.

@@ -12,8 +12,6 @@ Public Class nuevoXXX
     Dim conteofilas, conteofilas2 As Integer
     Dim reglon As Integer
     Dim pag As Integer
-    Dim grupos As String = " "
-    Dim xx As New item
     Dim ii As New item
     Dim nombre_empresa, rut_empresa, folio_empresa As String
 
@@ -22,7 +20,6 @@ Public Class nuevoXXX
     ''' grouping menu, then the line rows, the TOTAL row and the header fields, and finally close.
     ''' </summary>
     Private Sub nuevoXXX_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim i As Integer
         Dim entrada, salida, programa As String
         Dim fila As Integer
 
@@ -75,7 +72,6 @@ Public Class nuevoXXX
             lector.MoveNext()
         End While
 
-        i = 0
         fila = 0
         While Not rs.EOF
             DataGridView1.Rows.Add()
@@ -192,8 +188,7 @@ Public Class nuevoXXX
         Dim app As New Microsoft.Office.Interop.Excel.Application
         Dim book As Microsoft.Office.Interop.Excel.Workbook = app.Workbooks.Add(value)
         Dim sheet As Microsoft.Office.Interop.Excel.Worksheet = CType(book.Sheets(1), Microsoft.Office.Interop.Excel.Worksheet)
-        Dim r As New Random
-        Dim dd, mm, aa, diaactual, rutafinal As String
+        Dim dd, mm, aa, rutafinal As String
         Dim i, j As Integer
 
         SaveFileDialog1.DefaultExt = "xls"
@@ -367,7 +362,6 @@ Public Class nuevoXXX
         Dim fuentetit As New System.Drawing.Font("Microsoft Sans Serif", 11, FontStyle.Bold)
         Dim fuente9 As New System.Drawing.Font("Microsoft Sans Serif", 5)
         Dim fuente8 As New System.Drawing.Font("Microsoft Sans Serif", 5)
-        Dim cabecera As Integer
         Dim linea As Integer
         Dim reglonaimprimir As Integer
         Dim columna As Integer
@@ -417,7 +411,6 @@ Public Class nuevoXXX
         e.Graphics.DrawLine(Pens.Black, 43, 120, 1080, 120)
 
         linea = 160
-        cabecera = 45
         reglonaimprimir = 0
         columna = 0
 
@@ -591,7 +584,7 @@ Public Class nuevoXXX
     End Sub
 
     Private Sub SeleccioneCampoToolStripMenuItem_DropDownItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles SeleccioneCampoToolStripMenuItem.DropDownItemClicked
-        Dim i, j As Integer
+        Dim i As Integer
         Dim campo As String
         i = DataGridView1.Rows.Count
 
@@ -630,7 +623,6 @@ Public Class nuevoXXX
         ' that column's heading.
         DataGridView1.Columns(2).HeaderText = e.ClickedItem.Text.ToUpper
         i = 0
-        j = 0
         While Not rs.EOF
             DataGridView1.Rows.Add()
 
