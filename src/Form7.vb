@@ -150,7 +150,7 @@ Public Class Form7
             PrintPreviewDialog1.Document = PrintDocument1
             PrintPreviewDialog1.ShowDialog()
         Catch ex As Exception
-            MsgBox("Un error a ocurrido mientras se trataba de cargar lavista previa del documento. Asegúrese que tener acceso a una impresora.Una impresora debe estar conectada para que la vista previa funcione.", 0, Me.Text)
+            MsgBox("Un error a ocurrido mientras se trataba de cargar lavista previa del documento. Asegúrese que tener acceso a una impresora.Una impresora debe estar conectada para que la vista previa funcione.", MsgBoxStyle.OkOnly, Me.Text)
         End Try
     End Sub
 

@@ -208,7 +208,7 @@ Public Class NuevoMantenedor
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
-            If ListBox1.SelectedIndex <> "-1" Then
+            If ListBox1.SelectedIndex <> -1 Then
                 Dim aString As String
 
                 aString = ""
@@ -458,7 +458,7 @@ Public Class NuevoMantenedor
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim stw3 As System.IO.StreamWriter
-        If ListBox2.SelectedIndex <> "-1" Then
+        If ListBox2.SelectedIndex <> -1 Then
             ' Copied first, as in Button2_Click.
             For Each i As Integer In Me.ListBox2.SelectedIndices.Cast(Of Integer).ToArray()
                 Me.ListBox2.Items.RemoveAt(i)
@@ -1055,8 +1055,7 @@ Public Class NuevoMantenedor
         ' list. Only edits there map to the column named by cadena. The row is found by the Numero
         ' value in column 0.
         If (e.ColumnIndex = 1) Then
-            ' MsgBox returns 1 for OK.
-            If MsgBox("Desea Guardar este Cambio", MsgBoxStyle.OkCancel, "Mantenedor de Datos") = 1 Then
+            If MsgBox("Desea Guardar este Cambio", MsgBoxStyle.OkCancel, "Mantenedor de Datos") = MsgBoxResult.Ok Then
                 comdbf.CommandText = "update centroco set " & cadena & " = ('" & escapaTexto(grid.Item(e.ColumnIndex, e.RowIndex).Value) & "') where numero = '" & escapaTexto(grid.Item(0, e.RowIndex).Value) & "'"
                 comdbf.ActiveConnection = condbf
                 comdbf.Execute()
