@@ -12,7 +12,7 @@ Public Class Form7
     Dim rs As ADODB.Recordset
     Dim ii As New modulo.item
     Private Sub Form7_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ruta = Application.StartupPath.ToString
+        ruta = Application.StartupPath
         ' The dBase driver treats each .dbf file in the startup folder as a table.
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
@@ -207,7 +207,7 @@ Public Class Form7
                     For i As Integer = 0 To DataGridView1.ColumnCount - 1
                         ' Row 1 of the sheet holds the column names, so grid row i goes to sheet row
                         ' i+2.
-                        oSheet.Cells(1, i + 1) = DataGridView1.Columns(i).Name.ToString
+                        oSheet.Cells(1, i + 1) = DataGridView1.Columns(i).Name
                         oSheet.Cells(1, i + 1).Font.Bold = True
                     Next
                     For i As Integer = 0 To DataGridView1.RowCount - 1
@@ -227,7 +227,7 @@ Public Class Form7
                             oSheet.Columns(j + 1).AutoFit()
                         Next
                     Next
-                    oSheet.SaveAs(SaveFileDialog1.FileName.ToString)
+                    oSheet.SaveAs(SaveFileDialog1.FileName)
                     MessageBox.Show("Archivo Guardado", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
                     MessageBox.Show("Debe Elegir Archivo", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -321,10 +321,10 @@ Public Class Form7
         e.Graphics.DrawString(": " & ConsumoGeneral.Label2.Text, fTitulo, System.Drawing.Brushes.Black, 150, 80)
 
         e.Graphics.DrawString("Rut", fTitulo, System.Drawing.Brushes.Black, 40, 100)
-        e.Graphics.DrawString(": " & ConsumoGeneral.Label5.Text.ToString, fTitulo, System.Drawing.Brushes.Black, 150, 100)
+        e.Graphics.DrawString(": " & ConsumoGeneral.Label5.Text, fTitulo, System.Drawing.Brushes.Black, 150, 100)
 
         e.Graphics.DrawString("Código Cliente", fTitulo, System.Drawing.Brushes.Black, 300, 100)
-        e.Graphics.DrawString(": " & inicial.ComboBox2.Text.ToString, fTitulo, System.Drawing.Brushes.Black, 410, 100)
+        e.Graphics.DrawString(": " & inicial.ComboBox2.Text, fTitulo, System.Drawing.Brushes.Black, 410, 100)
 
         e.Graphics.DrawString("Factura N°", fTitulo, System.Drawing.Brushes.Black, 40, 120)
 

@@ -72,7 +72,7 @@ Public Class NuevoMantenedor
         Try
             Dim comando As String
             Dim comando2 As String
-            ruta = Application.StartupPath.ToString()
+            ruta = Application.StartupPath
 
             Dim ban As Object
             Call creaArchivosTexto()
@@ -98,7 +98,7 @@ Public Class NuevoMantenedor
                 condbf.Close()
 
             End If
-            ruta = Application.StartupPath.ToString()
+            ruta = Application.StartupPath
             condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
             condbf.Open()
             ' centroco.dbf holds one row per phone number with the six field columns. Both
@@ -172,7 +172,7 @@ Public Class NuevoMantenedor
                 ListBox1.Items.Add(TextBox1.Text)
                 stw2.Dispose()
 
-                ruta = Application.StartupPath.ToString()
+                ruta = Application.StartupPath
                 condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
                 condbf.Open()
                 comdbf.ActiveConnection = condbf
@@ -216,7 +216,7 @@ Public Class NuevoMantenedor
                 ' on that one name. The indexes are copied first: under Mono, removing an item
                 ' while enumerating SelectedIndices throws.
                 For Each i As Integer In Me.ListBox1.SelectedIndices.Cast(Of Integer).ToArray()
-                    aString = CType(ListBox1.Items.Item(i), String)
+                    aString = ListBox1.Items.Item(i)
                     Me.ListBox1.Items.RemoveAt(i)
                 Next
 
@@ -255,7 +255,7 @@ Public Class NuevoMantenedor
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ruta = Application.StartupPath.ToString()
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
         comdbf.ActiveConnection = condbf
@@ -281,7 +281,7 @@ Public Class NuevoMantenedor
         Dim centro As Object
         'ARMA LOS COMBOS 
         Me.ComboBox1.Items.Clear()
-        ruta = Application.StartupPath.ToString()
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
         comdbf.CommandText = "select * from traducci.dbf "
@@ -302,7 +302,7 @@ Public Class NuevoMantenedor
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' With no field selected there is nothing to show.
         If Me.ComboBox1.SelectedIndex = -1 Then Exit Sub
-        ruta = Application.StartupPath.ToString()
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
         comdbf.ActiveConnection = condbf
@@ -433,7 +433,7 @@ Public Class NuevoMantenedor
         If Me.ComboBox1.SelectedIndex >= 0 Then
             Dim centro2 As String
             centro = Me.ComboBox1.Items.Item(Me.ComboBox1.SelectedIndex)
-            ruta = Application.StartupPath.ToString()
+            ruta = Application.StartupPath
             condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
             condbf.Open()
             comdbf.CommandText = "select CAMPO from traducci.dbf WHERE NOMBRE = '" & escapaTexto(centro) & "'"
@@ -473,7 +473,7 @@ Public Class NuevoMantenedor
                 Dim centro As Object
                 Dim centro2 As String
                 centro = Me.ComboBox1.Items.Item(Me.ComboBox1.SelectedIndex)
-                ruta = Application.StartupPath.ToString()
+                ruta = Application.StartupPath
                 condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
                 condbf.Open()
                 comdbf.CommandText = "select CAMPO from traducci.dbf WHERE NOMBRE = '" & escapaTexto(centro) & "'"
@@ -563,7 +563,7 @@ Public Class NuevoMantenedor
     Private Function NumCam()
         Dim centro As Object
         Dim result As Integer
-        ruta = Application.StartupPath.ToString()
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
         comdbf.CommandText = "select nombre from traducci where nombre is not null"
@@ -633,10 +633,10 @@ Public Class NuevoMantenedor
 
             workSheet = workBk.Sheets(1)
 
-            Label3.Text = "Archivo Cargado:" & OpenFileDialog1.FileName.ToString
+            Label3.Text = "Archivo Cargado:" & OpenFileDialog1.FileName
 
             ' LO VUELVO A CARGAR
-            ruta = Application.StartupPath.ToString()
+            ruta = Application.StartupPath
             condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
             condbf.Open()
             ' centroco.dbf is replaced entirely, so every assignment not in the sheet is lost. The
@@ -808,7 +808,7 @@ Public Class NuevoMantenedor
                             stw3.Dispose()
                         Finally
                             If Not stw3 Is Nothing Then
-                                DirectCast(stw3, IDisposable).Dispose()
+                                stw3.Dispose()
                             End If
                         End Try
                         lector.MoveNext()
@@ -864,7 +864,7 @@ Public Class NuevoMantenedor
     Private Sub TabPage3_Enter_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabPage3.Enter
         Dim centro As Object
         Dim cuenta, numi As Integer
-        ruta = Application.StartupPath.ToString()
+        ruta = Application.StartupPath
         cuenta = NumCam() - 2
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
@@ -899,7 +899,7 @@ Public Class NuevoMantenedor
             Cursor.Current = Cursors.WaitCursor
             Dim ruta2 As Object
 
-            ruta2 = Application.StartupPath.ToString()
+            ruta2 = Application.StartupPath
 
             'Elimina Base Actual y Recrea un Vacio
             If (System.IO.File.Exists(ruta2 & "\base.dbf")) Then
@@ -1033,7 +1033,7 @@ Public Class NuevoMantenedor
     Private Sub grid_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grid.CellValueChanged
 
         Cursor.Current = Cursors.WaitCursor
-        ruta = Application.StartupPath.ToString()
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
         comdbf.ActiveConnection = condbf

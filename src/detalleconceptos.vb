@@ -10,7 +10,7 @@ Public Class detalleconceptos
     Private ii As New item
 
     Private Sub detalleconceptos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ruta = Application.StartupPath.ToString
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
         ii = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)

@@ -9,7 +9,7 @@ Public Class imprimetodo
     Private ggg As String = " "
     Dim ii As New item
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ruta = Application.StartupPath.ToString
+        ruta = Application.StartupPath
         ' DefaultDir and SourceDB both point at the program folder, so the period table and
         ' centroco are read from .dbf files placed there.
         condbf.ConnectionString = "DefaultDir=" & ruta & ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" & ruta
@@ -73,7 +73,7 @@ Public Class imprimetodo
         e.Graphics.DrawString("Cliente", fuente, Brushes.Black, 40, 80)
         e.Graphics.DrawString(": " & inicial.Label2.Text, fuente, Brushes.Black, 150, 80)
         e.Graphics.DrawString("Código Cliente", fuente, Brushes.Black, 40, 100)
-        e.Graphics.DrawString(": " & inicial.ComboBox2.Text.ToString, fuente, Brushes.Black, 150, 100)
+        e.Graphics.DrawString(": " & inicial.ComboBox2.Text, fuente, Brushes.Black, 150, 100)
         e.Graphics.DrawString("Usuario", fuente, Brushes.Black, 40, 120)
         e.Graphics.DrawString(": " & rs.Fields("usuario").Value.ToString, fuente, Brushes.Black, 150, 120)
         e.Graphics.DrawString("Celular", fuente, Brushes.Black, 40, 140)
@@ -203,7 +203,7 @@ linea:
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        ruta = Application.StartupPath.ToString
+        ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" & ruta & ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" & ruta
         condbf.Open()
         ii = inicial.ComboBox1.Items.Item(inicial.ComboBox1.SelectedIndex)

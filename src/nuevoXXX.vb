@@ -23,7 +23,7 @@ Public Class nuevoXXX
         Dim entrada, salida, programa As String
         Dim fila As Integer
 
-        ruta = Application.StartupPath.ToString
+        ruta = Application.StartupPath
         ' Removes the previous RESUMEN tables and the CDX index first, so data from an earlier run
         ' cannot be shown if the conversion produces nothing.
         If System.IO.File.Exists(Application.StartupPath & "\indice.CDX") = True Then
@@ -187,7 +187,7 @@ Public Class nuevoXXX
         ' user saves.
         Dim app As New Microsoft.Office.Interop.Excel.Application
         Dim book As Microsoft.Office.Interop.Excel.Workbook = app.Workbooks.Add(value)
-        Dim sheet As Microsoft.Office.Interop.Excel.Worksheet = CType(book.Sheets(1), Microsoft.Office.Interop.Excel.Worksheet)
+        Dim sheet As Microsoft.Office.Interop.Excel.Worksheet = book.Sheets(1)
         Dim dd, mm, aa, rutafinal As String
         Dim i, j As Integer
 
@@ -220,7 +220,7 @@ Public Class nuevoXXX
 
                     Cursor.Current = Cursors.WaitCursor
                     For i = 0 To DataGridView1.ColumnCount - 1
-                        sheet.Cells(1, i + 1) = DataGridView1.Columns(i).HeaderText.ToString
+                        sheet.Cells(1, i + 1) = DataGridView1.Columns(i).HeaderText
                         sheet.Cells(1, i + 1).Font.Bold = True
                     Next
                     For i = 0 To DataGridView1.RowCount - 1
@@ -265,7 +265,7 @@ Public Class nuevoXXX
                         Next
                     Next
 
-                    sheet.SaveAs(SaveFileDialog1.FileName.ToString)
+                    sheet.SaveAs(SaveFileDialog1.FileName)
                     Cursor = Cursors.Default
                     MessageBox.Show("Archivo Guardado", "Aviso", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Else
@@ -391,13 +391,13 @@ Public Class nuevoXXX
         'Obteniendo información del encabezado
 
         e.Graphics.DrawString("Cliente", fuentereg, Brushes.Black, 40, 60)
-        e.Graphics.DrawString(": " & nombre_empresa.ToString, fuentereg, Brushes.Black, 150, 60)
+        e.Graphics.DrawString(": " & nombre_empresa, fuentereg, Brushes.Black, 150, 60)
 
         e.Graphics.DrawString("Rut", fuentereg, Brushes.Black, 40, 80)
-        e.Graphics.DrawString(": " & rut_empresa.ToString, fuentereg, Brushes.Black, 150, 80)
+        e.Graphics.DrawString(": " & rut_empresa, fuentereg, Brushes.Black, 150, 80)
 
         e.Graphics.DrawString("Código Cliente", fuentereg, Brushes.Black, 300, 80)
-        e.Graphics.DrawString(": " & inicial.ComboBox2.Text.ToString, fuentereg, Brushes.Black, 410, 80)
+        e.Graphics.DrawString(": " & inicial.ComboBox2.Text, fuentereg, Brushes.Black, 410, 80)
 
         e.Graphics.DrawString("Factura N°", fuentereg, Brushes.Black, 40, 100)
         e.Graphics.DrawString(": " & folio_empresa, fuentereg, Brushes.Black, 150, 100)
@@ -420,7 +420,7 @@ Public Class nuevoXXX
 
         e.Graphics.DrawString("CELULAR", fuente8, Brushes.Black, 45, linea - 20)
         e.Graphics.DrawString("USUARIO", fuente8, Brushes.Black, 90, linea - 20)
-        e.Graphics.DrawString(DataGridView1.Columns(2).HeaderText.ToString, fuente8, Brushes.Black, 280, linea - 20)
+        e.Graphics.DrawString(DataGridView1.Columns(2).HeaderText, fuente8, Brushes.Black, 280, linea - 20)
         e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 370, linea - 30, drawformat)
         e.Graphics.DrawString("FAM.", fuente8, Brushes.Black, 370, linea - 20, drawformat)
         e.Graphics.DrawString("MIN.", fuente8, Brushes.Black, 400, linea - 30, drawformat)
