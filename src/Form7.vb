@@ -10,7 +10,7 @@ Public Class Form7
     Dim pag As Integer
     Dim grupo As String = " "
     Dim rs As ADODB.Recordset
-    Dim ii As New modulo.item
+    Dim factura As New item
     Private Sub Form7_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ruta = Application.StartupPath
         ' The dBase driver treats each .dbf file in the startup folder as a table.
@@ -19,11 +19,11 @@ Public Class Form7
 
         ' Throws if nothing is selected in inicial.ComboBox1. The selected item's Value is placed
         ' in the FROM clause as the table name.
-        ii = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
+        factura = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
         ' Groups by GRUPO, ITEM and CONCEPTO. IVA is 19% of (valor+descue), except in '09.- Otros
         ' Servicios', which gets no IVA and whose total is just (valor+descue). For example, valor
         ' 1000 and descue 0 give IVA 190 and total 1190, or IVA 0 and total 1000 in that group.
-        comdbf.CommandText = "select  GRUPO,ITEM as SUBGRUPO,CONCEPTO, sum(valor) as [NETO ($)],SUM(DESCUE) AS [DESCTO ($)], sum(iif(grupo='09.- Otros Servicios',0,((valor+descue)*0.19))) as [IVA ($)], sum(iif(grupo='09.- Otros Servicios',(valor+descue),((valor+descue)*1.19))) as [TOTAL ($)] from " & ii.Value & "  group by grupo,item,concepto"
+        comdbf.CommandText = "select  GRUPO,ITEM as SUBGRUPO,CONCEPTO, sum(valor) as [NETO ($)],SUM(DESCUE) AS [DESCTO ($)], sum(iif(grupo='09.- Otros Servicios',0,((valor+descue)*0.19))) as [IVA ($)], sum(iif(grupo='09.- Otros Servicios',(valor+descue),((valor+descue)*1.19))) as [TOTAL ($)] from " & factura.Value & "  group by grupo,item,concepto"
         comdbf.ActiveConnection = condbf
         rs = comdbf.Execute
 
@@ -40,10 +40,10 @@ Public Class Form7
 
         DataGridView1.DataSource = dataTable
 
-        ii = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
+        factura = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
         ' The grand totals use the same IVA rule, but only count rows whose CELULAR matches a
         ' numero in centroco. The grouped query above has no such join.
-        comdbf.CommandText = "select sum(a.valor) as NETO, sum(a.descue) as DESCTO,sum(iif(grupo='09.- Otros Servicios',0,((a.valor+a.descue)*0.19))) as IVA, sum(iif(grupo='09.- Otros Servicios',(a.valor+a.descue),((a.valor+a.descue)*1.19))) as TOTAL  from " & ii.Value & " a, centroco b where a.CELULAR = b.numero "
+        comdbf.CommandText = "select sum(a.valor) as NETO, sum(a.descue) as DESCTO,sum(iif(grupo='09.- Otros Servicios',0,((a.valor+a.descue)*0.19))) as IVA, sum(iif(grupo='09.- Otros Servicios',(a.valor+a.descue),((a.valor+a.descue)*1.19))) as TOTAL  from " & factura.Value & " a, centroco b where a.CELULAR = b.numero "
         comdbf.ActiveConnection = condbf
         rs = comdbf.Execute
 

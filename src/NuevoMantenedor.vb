@@ -74,7 +74,7 @@ Public Class NuevoMantenedor
             Dim comando2 As String
             ruta = Application.StartupPath
 
-            Dim ban As Object
+            Dim nombre As Object
             Call creaArchivosTexto()
             If Not (System.IO.File.Exists(Application.StartupPath & "\traducci.dbf")) Then
                 condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
@@ -145,9 +145,9 @@ Public Class NuevoMantenedor
             lector = comdbf.Execute
             ' Only named slots are listed, in table order.
             While (Not lector.EOF)
-                ban = lector.Fields("nombre").Value.ToString
-                If ban <> "" Then
-                    Me.ListBox1.Items.Add(ban)
+                nombre = lector.Fields("nombre").Value.ToString
+                If nombre <> "" Then
+                    Me.ListBox1.Items.Add(nombre)
                 End If
                 lector.MoveNext()
             End While
@@ -209,21 +209,21 @@ Public Class NuevoMantenedor
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
             If ListBox1.SelectedIndex <> -1 Then
-                Dim aString As String
+                Dim nombre As String
 
-                aString = ""
-                ' aString keeps the last removed item, and the database and file steps below act
+                nombre = ""
+                ' nombre keeps the last removed item, and the database and file steps below act
                 ' on that one name. The indexes are copied first: under Mono, removing an item
                 ' while enumerating SelectedIndices throws.
                 For Each i As Integer In Me.ListBox1.SelectedIndices.Cast(Of Integer).ToArray()
-                    aString = ListBox1.Items.Item(i)
+                    nombre = ListBox1.Items.Item(i)
                     Me.ListBox1.Items.RemoveAt(i)
                 Next
 
                 Me.ListBox1.Update()
                 condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
                 condbf.Open()
-                comdbf.CommandText = "select CAMPO from traducci.dbf WHERE NOMBRE = '" + escapaTexto(aString) + "'"
+                comdbf.CommandText = "select CAMPO from traducci.dbf WHERE NOMBRE = '" + escapaTexto(nombre) + "'"
                 comdbf.ActiveConnection = condbf
                 lector = comdbf.Execute()
                 Dim centro As Object

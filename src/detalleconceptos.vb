@@ -7,14 +7,14 @@ Public Class detalleconceptos
     Private comdbf As New ADODB.Command
     Private ruta As String
     Private rs As ADODB.Recordset
-    Private ii As New item
+    Private factura As New item
 
     Private Sub detalleconceptos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" + ruta + ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" + ruta
         condbf.Open()
-        ii = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
-        comdbf.CommandText = "select * from " & ii.Value & " where CONCEPTO = ? and ITEM = ?"
+        factura = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
+        comdbf.CommandText = "select * from " & factura.Value & " where CONCEPTO = ? and ITEM = ?"
         comdbf.ActiveConnection = condbf
         comdbf.Parameters.Append(comdbf.CreateParameter("concepto", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 50, Form7.Label1.Text))
         comdbf.Parameters.Append(comdbf.CreateParameter("item", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, 50, Form7.Label2.Text))

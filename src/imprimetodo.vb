@@ -3,22 +3,22 @@ Public Class imprimetodo
     Private comdbf As New ADODB.Command
     Private ruta As String
     Private rs As ADODB.Recordset
-    Private grupos As String = " "
+    Private celular As String = " "
     ' Indexes 0 to 3 hold neto, descto, iva and total of the line being printed.
     Private incremento(3) As Integer
-    Private ggg As String = " "
-    Dim ii As New item
+    Private grupo As String = " "
+    Dim factura As New item
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ruta = Application.StartupPath
         ' DefaultDir and SourceDB both point at the program folder, so the period table and
         ' centroco are read from .dbf files placed there.
         condbf.ConnectionString = "DefaultDir=" & ruta & ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" & ruta
         condbf.Open()
-        ii = inicial.ComboBox1.Items.Item(inicial.ComboBox1.SelectedIndex)
+        factura = inicial.ComboBox1.Items.Item(inicial.ComboBox1.SelectedIndex)
         ' The table name comes from the selected period. Each row sums one user, line, group, item
         ' and concept. IVA is 19% of valor+descue and TOTAL is 119%: valor 1000 and descue 100
         ' give IVA 209 and TOTAL 1309.
-        comdbf.CommandText = "select b.usuario, b.nombre, CELULAR, GRUPO, ITEM , concepto,sum(durac) as [UNIDADES UTILIZADAS],sum(valor) as NETO,sum(descue) as DESCTO, sum((valor+descue)*0.19) as IVA, sum((valor+descue)*1.19) as TOTAL from " & ii.Value & " a, centroco b where a.celular=b.numero group by b.usuario, b.nombre, celular, grupo, item, concepto"
+        comdbf.CommandText = "select b.usuario, b.nombre, CELULAR, GRUPO, ITEM , concepto,sum(durac) as [UNIDADES UTILIZADAS],sum(valor) as NETO,sum(descue) as DESCTO, sum((valor+descue)*0.19) as IVA, sum((valor+descue)*1.19) as TOTAL from " & factura.Value & " a, centroco b where a.celular=b.numero group by b.usuario, b.nombre, celular, grupo, item, concepto"
         comdbf.ActiveConnection = condbf
         Me.rs = comdbf.Execute
         Try
@@ -95,13 +95,13 @@ Public Class imprimetodo
         e.Graphics.DrawString("DESCTO", fuente3, Brushes.Black, 680, primer_y - 40, centrar)
         e.Graphics.DrawString("IVA", fuente3, Brushes.Black, 740, primer_y - 40, centrar)
         e.Graphics.DrawString("TOTAL", fuente3, Brushes.Black, 800, primer_y - 40, centrar)
-        ' Resetting ggg on every page makes the first group heading always print. Later headings
+        ' Resetting grupo on every page makes the first group heading always print. Later headings
         ' print only when grupo changes.
-        ggg = " "
-        grupos = rs.Fields("celular").Value.ToString
+        grupo = " "
+        celular = rs.Fields("celular").Value.ToString
         ' Rows of one line must be consecutive in rs. A change in celular ends this page, so rows
         ' arriving apart would print the same line on several pages.
-        While (grupos = rs.Fields("celular").Value.ToString)
+        While (celular = rs.Fields("celular").Value.ToString)
             ' A line with more rows than the page holds goes on on the next page, where the sums
             ' carry on.
             If primer_y + 60 > margenArri + altoHoja_imprc Then
@@ -111,9 +111,9 @@ Public Class imprimetodo
             While (columnas < 8)
                 Select Case columnas
                     Case 0
-                        If ggg <> rs.Fields("grupo").Value.ToString Then
+                        If grupo <> rs.Fields("grupo").Value.ToString Then
                             e.Graphics.DrawString(rs.Fields("grupo").Value.ToString, fuente3, Brushes.Black, 45, primer_y)
-                            ggg = rs.Fields("grupo").Value.ToString
+                            grupo = rs.Fields("grupo").Value.ToString
                             primer_y = primer_y + 20
                         End If
                     Case 1
@@ -180,7 +180,7 @@ linea:
         ReDim incremento(3)
         ' rs is already on the next line's first row, so the next PrintPage call starts there.
         If Not rs.EOF Then
-            grupos = rs.Fields("celular").Value.ToString
+            celular = rs.Fields("celular").Value.ToString
             e.HasMorePages = True
             columnas = 0
             primer_y = 200
@@ -206,8 +206,8 @@ linea:
         ruta = Application.StartupPath
         condbf.ConnectionString = "DefaultDir=" & ruta & ";Driver={Microsoft dBASE Driver (*.dbf)};SourceType=DBF;SourceDB=" & ruta
         condbf.Open()
-        ii = inicial.ComboBox1.Items.Item(inicial.ComboBox1.SelectedIndex)
-        comdbf.CommandText = "select b.usuario, b.nombre, CELULAR, GRUPO, ITEM , concepto,sum(durac) as [UNIDADES UTILIZADAS],sum(valor) as NETO,sum(descue) as DESCTO, sum((valor+descue)*0.19) as IVA, sum((valor+descue)*1.19) as TOTAL from " & ii.Value & " a, centroco b where a.celular=b.numero group by b.usuario, b.nombre, celular, grupo, item, concepto"
+        factura = inicial.ComboBox1.Items.Item(inicial.ComboBox1.SelectedIndex)
+        comdbf.CommandText = "select b.usuario, b.nombre, CELULAR, GRUPO, ITEM , concepto,sum(durac) as [UNIDADES UTILIZADAS],sum(valor) as NETO,sum(descue) as DESCTO, sum((valor+descue)*0.19) as IVA, sum((valor+descue)*1.19) as TOTAL from " & factura.Value & " a, centroco b where a.celular=b.numero group by b.usuario, b.nombre, celular, grupo, item, concepto"
         comdbf.ActiveConnection = condbf
         Me.rs = comdbf.Execute
         PrintDialog1.Document = PrintDocument1

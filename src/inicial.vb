@@ -56,10 +56,10 @@ Public Class inicial
     ''' Muestra el nombre y el RUT del cliente y el folio, tomados de la tabla de la factura.
     ''' </summary>
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim ii As item = ComboBox1.SelectedItem
+        Dim factura As item = ComboBox1.SelectedItem
         Try
             condbf.Open()
-            comdbf.CommandText = "select NOMBRE, RUT, FOLIO from " & ii.Value
+            comdbf.CommandText = "select NOMBRE, RUT, FOLIO from " & factura.Value
             comdbf.ActiveConnection = condbf
             rs = comdbf.Execute
             Label2.Text = rs.Fields("NOMBRE").Value.ToString
@@ -68,7 +68,7 @@ Public Class inicial
             condbf.Close()
         Catch ex As Exception
             condbf.Close()
-            MsgBox("No se pudo leer la factura " & ii.Value, MsgBoxStyle.Exclamation, Me.Text)
+            MsgBox("No se pudo leer la factura " & factura.Value, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 

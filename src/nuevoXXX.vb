@@ -12,7 +12,7 @@ Public Class nuevoXXX
     Dim conteofilas, conteofilas2 As Integer
     Dim reglon As Integer
     Dim pag As Integer
-    Dim ii As New item
+    Dim factura As New item
     Dim nombre_empresa, rut_empresa, folio_empresa As String
 
     ''' <summary>
@@ -38,9 +38,9 @@ Public Class nuevoXXX
 
         ' The selected item of ComboBox1 on the inicial form names the source table. Its Value is
         ' passed to resumen.exe and is queried again for the header fields.
-        ii = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
+        factura = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
 
-        entrada = """" & ruta & "\" & ii.Value & """"
+        entrada = """" & ruta & "\" & factura.Value & """"
         salida = """" & ruta & "\" & "RESUMEN" & """"
 
         programa = "resumen.exe " & entrada & " " & salida
@@ -149,7 +149,7 @@ Public Class nuevoXXX
         '*********************CARGANDO DATOS DE LA EMPRESA PARA LA IMPRESION***********
         'Obteniendo información del encabezado
 
-        comdbf.CommandText = "select distinct ciclo,folio,rut,nombre from " & ii.Value
+        comdbf.CommandText = "select distinct ciclo,folio,rut,nombre from " & factura.Value
         comdbf.ActiveConnection = condbf
         rs = comdbf.Execute()
 
