@@ -40,7 +40,6 @@ Public Class Form7
 
         DataGridView1.DataSource = dataTable
 
-        factura = inicial.ComboBox1.Items(inicial.ComboBox1.SelectedIndex)
         ' The grand totals use the same IVA rule, but only count rows whose CELULAR matches a
         ' numero in centroco. The grouped query above has no such join.
         comdbf.CommandText = "select sum(a.valor) as NETO, sum(a.descue) as DESCTO,sum(iif(grupo='09.- Otros Servicios',0,((a.valor+a.descue)*0.19))) as IVA, sum(iif(grupo='09.- Otros Servicios',(a.valor+a.descue),((a.valor+a.descue)*1.19))) as TOTAL  from " & factura.Value & " a, centroco b where a.CELULAR = b.numero "

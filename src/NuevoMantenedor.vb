@@ -35,10 +35,6 @@ Public Class NuevoMantenedor
     ''' </summary>
     Private Sub creaArchivosTexto()
         Dim stw As System.IO.StreamWriter
-        If Not System.IO.File.Exists(Application.StartupPath & "\centrocosto.txt") Then
-        End If
-        If Not System.IO.File.Exists(Application.StartupPath & "\usuario.txt") Then
-        End If
         If Not System.IO.File.Exists(Application.StartupPath & "\campo1.txt") Then
             stw = New System.IO.StreamWriter(Application.StartupPath & "\campo1.txt", False)
             stw.Dispose()
@@ -979,8 +975,6 @@ Public Class NuevoMantenedor
             ComboBox1.Items.Clear()
             ComboBox2.Items.Clear()
 
-            grid2.Columns.Clear()
-            grid.Columns.Clear()
             grid2.Columns.Clear()
             grid.Columns.Clear()
             ListBox1.Items.Clear()
